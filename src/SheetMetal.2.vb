@@ -357,7 +357,7 @@ Partial Public Class SheetMetal
                                 DataGridView1.Rows(CInt(z)).Cells(1).Value = True
                             Else
                                 DataGridView1.Rows(CInt(z)).Cells(1).Value = False
-                                DataGridView1.Rows(CInt(z)).Cells(7).Value = SMIconDisabled
+                                DataGridView1.Rows(CInt(z)).Cells(7).Value = SMIconDisabled.ToBitmap
                             End If
 
                             ' Parts found in a library folder are unticked and greyed.

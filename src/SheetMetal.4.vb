@@ -5,8 +5,6 @@ Imports InventorMatProp2.InventorMatProp2
 Partial Public Class SheetMetal
     Inherits System.Windows.Forms.Form
 
-    Private invProperty As Inventor.Property
-
     '******************** List of parts on block opening *******************************
 
     Public Sub AllPartsRead()

@@ -83,6 +83,11 @@ Public Class StandardAddInServer
         ' WithEvents, clicks reach the OnExecute handler below.
         m_MatPropSheetMetalButtonDef = controlDefs.AddButtonDefinition("DXF Export", "Export Flat Pattern to DXF/DWG or STEP", CommandTypesEnum.kFileOperationsCmdType, m_ClientID, "", "", smallIcon, largeIcon, ButtonDisplayEnum.kDisplayTextInLearningMode)
 
+        ' The Settings entry of the classic File menu, with the same client ID.
+        smallIcon = Microsoft.VisualBasic.Compatibility.VB6.IconToIPicture(New System.Drawing.Icon(My.Resources.MatPropLibrarySettings, 16, 16))
+        largeIcon = Microsoft.VisualBasic.Compatibility.VB6.IconToIPicture(New System.Drawing.Icon(My.Resources.MatPropLibrarySettings, iconSize, iconSize))
+        m_MatPropSettingsButtonDef = controlDefs.AddButtonDefinition("Settings", "MatProp Settings", CommandTypesEnum.kFileOperationsCmdType, m_ClientID, "", "Sheet Metal Export settings", smallIcon, largeIcon, ButtonDisplayEnum.kDisplayTextInLearningMode)
+
         matPropCategory = IV.CommandManager.CommandCategories.Add("MatProp", "ValreRiaCategory", m_ClientID)
         matPropCategory.Add(m_MatPropSheetMetalButtonDef)
 
@@ -346,6 +351,14 @@ Public Class StandardAddInServer
         oForm.ShowDialog(New WindowWrapper(IV.MainFrameHWND))
     End Sub
 
+
+    'Click on the classic Settings entry: the same dialog as the Settings menu item of SheetMetal
+    Private Sub m_MatPropSettingsButtonDef_OnExecute(ByVal Context As Inventor.NameValueMap) Handles m_MatPropSettingsButtonDef.OnExecute
+        Dim MatPropSettings As MatPropSettings = New MatPropSettings()
+        MatPropSettings.Width = 508
+        MatPropSettings.Height = 396
+        MatPropSettings.ShowDialog()
+    End Sub
 
     Private Sub m_appEvents_OnSaveDocument(ByVal DocumentObject As Inventor._Document, ByVal BeforeOrAfter As Inventor.EventTimingEnum, ByVal Context As Inventor.NameValueMap, ByRef HandlingCode As Inventor.HandlingCodeEnum) Handles m_appEvents.OnSaveDocument
     End Sub
