@@ -20,7 +20,9 @@ Friend Class Session
         Host = New Inventor.Application({Path.Combine(Folder, "Library")}, Style)
         Host.Documents.Open(Path.Combine(Folder, Document))
         AddIn.Activate(New Inventor.ApplicationAddInSite With {.Application = Host}, True)
-        Settings.Reset()
+        For Each setting As System.Configuration.SettingsProperty In Settings.Properties
+            Settings(setting.Name) = New System.Configuration.SettingsPropertyValue(setting).PropertyValue
+        Next
     End Sub
 
     Public Shared ReadOnly Property Settings As Global.InventorMatProp2.My.MySettings
