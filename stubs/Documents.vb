@@ -65,7 +65,7 @@ Namespace Inventor
 
     Public Class Document
         Implements _Document
-        Private Host As Documents
+        Friend Docs As Documents
         Friend ReadOnly Values As New Dictionary(Of String, String)
         Friend ReadOnly Occurrences As New List(Of String)
 
@@ -73,8 +73,8 @@ Namespace Inventor
         Public ReadOnly Property PropertySets As New PropertySets
         Public ReadOnly Property UnitsOfMeasure As New UnitsOfMeasure
 
-        Friend Overridable Sub Read(ByVal Docs As Documents, ByVal FileName As String)
-            Host = Docs
+        Friend Sub Read(ByVal Opened As Documents, ByVal FileName As String)
+            Docs = Opened
             _FullFileName = FileName
             If TypeOf Me Is DrawingDocument Then Return
             For Each line In File.ReadAllLines(FileName)
@@ -99,12 +99,6 @@ Namespace Inventor
         Friend Function Text(ByVal Name As String, Optional ByVal Otherwise As String = "") As String
             Return If(Values.ContainsKey(Name), Values(Name), Otherwise)
         End Function
-
-        Friend ReadOnly Property Docs As Documents
-            Get
-                Return Host
-            End Get
-        End Property
 
         Public ReadOnly Property FullDocumentName As String
             Get
@@ -140,12 +134,12 @@ Namespace Inventor
 
         ''' <summary>Brings the document's window to the front.</summary>
         Public Sub Activate()
-            Host.Show(Me, True)
+            Docs.Show(Me, True)
         End Sub
 
         ''' <summary>Closes the document's window; the window before it is active again. Nothing is saved.</summary>
         Public Sub Close(Optional ByVal SkipSave As Boolean = False)
-            Host.Show(Me, False)
+            Docs.Show(Me, False)
         End Sub
     End Class
 

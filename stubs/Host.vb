@@ -166,16 +166,13 @@ Namespace Inventor
         Inherits NamedItems(Of ButtonDefinition)
 
         Public Function AddButtonDefinition(ByVal DisplayName As String, ByVal InternalName As String, ByVal Classification As CommandTypesEnum, ByVal ClientId As String, ByVal DescriptionText As String, ByVal ToolTipText As String, ByVal StandardIcon As Object, ByVal LargeIcon As Object, ByVal ButtonDisplay As ButtonDisplayEnum) As ButtonDefinition
-            Return Put(InternalName, New ButtonDefinition With {.DisplayName = DisplayName, .InternalName = InternalName, .ClientId = ClientId, .StandardIcon = StandardIcon, .LargeIcon = LargeIcon})
+            Return Put(InternalName, New ButtonDefinition With {.DisplayName = DisplayName, .InternalName = InternalName})
         End Function
     End Class
 
     Public Class ButtonDefinition
         Public Property DisplayName As String
         Public Property InternalName As String
-        Public Property ClientId As String
-        Public Property StandardIcon As Object
-        Public Property LargeIcon As Object
 
         Public Event OnExecute(ByVal Context As NameValueMap)
 
@@ -189,13 +186,12 @@ Namespace Inventor
         Inherits NamedItems(Of CommandCategory)
 
         Public Function Add(ByVal DisplayName As String, ByVal InternalName As String, ByVal ClientId As String) As CommandCategory
-            Return Put(InternalName, New CommandCategory With {.DisplayName = DisplayName})
+            Return Put(InternalName, New CommandCategory)
         End Function
     End Class
 
     Public Class CommandCategory
         Inherits List(Of ButtonDefinition)
-        Public Property DisplayName As String
     End Class
 
     Public Class UserInterfaceManager
@@ -273,13 +269,12 @@ Namespace Inventor
         Inherits NamedItems(Of RibbonPanel)
 
         Public Function Add(ByVal DisplayName As String, ByVal InternalName As String, ByVal ClientId As String, Optional ByVal TargetPanelInternalName As String = "", Optional ByVal InsertBeforeTargetPanel As Boolean = False) As RibbonPanel
-            Return Put(InternalName, New RibbonPanel With {.DisplayName = DisplayName, .ClientId = ClientId})
+            Return Put(InternalName, New RibbonPanel With {.DisplayName = DisplayName})
         End Function
     End Class
 
     Public Class RibbonPanel
         Public Property DisplayName As String
-        Public Property ClientId As String
         Public ReadOnly Property CommandControls As New CommandControls
     End Class
 
@@ -313,12 +308,11 @@ Namespace Inventor
         Inherits NamedItems(Of CommandBar)
 
         Public Function Add(ByVal DisplayName As String, ByVal InternalName As String, Optional ByVal BarType As CommandBarTypeEnum = CommandBarTypeEnum.kRegularCommandBar, Optional ByVal ClientId As String = "") As CommandBar
-            Return Put(InternalName, New CommandBar With {.DisplayName = DisplayName, .InternalName = InternalName})
+            Return Put(InternalName, New CommandBar With {.InternalName = InternalName})
         End Function
     End Class
 
     Public Class CommandBar
-        Public Property DisplayName As String
         Public Property InternalName As String
         Public Property Visible As Boolean
         Public ReadOnly Property Controls As New CommandBarControls
