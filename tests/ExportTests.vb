@@ -3,10 +3,6 @@ Imports Inventor
 ''' <summary>Exports from the Sheet Metal Export dialog, and the controls they rest on.</summary>
 Public Class ExportTests
 
-    Private Shared Function Row(ByVal Form As SheetMetal, ByVal Name As String) As DataGridViewRow
-        Return Form.DataGridView1.Rows.Cast(Of DataGridViewRow)().Single(Function(r) CStr(r.Cells(0).Value) = Name)
-    End Function
-
     ''' <summary>The format string the stand-in's flat-pattern writer was given.</summary>
     Private Shared Function Format(ByVal File As String) As String
         Return System.IO.File.ReadAllLines(File).Single(Function(l) l.StartsWith("Format: ")).Substring(8)

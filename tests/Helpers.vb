@@ -74,6 +74,11 @@ Friend Module Modal
         Return texts
     End Function
 
+    ''' <summary>The dialog's row of the named file.</summary>
+    Public Function Row(ByVal Form As SheetMetal, ByVal Name As String) As DataGridViewRow
+        Return Form.DataGridView1.Rows.Cast(Of DataGridViewRow)().Single(Function(r) CStr(r.Cells(0).Value) = Name)
+    End Function
+
     ''' <summary>Raises a control's Click event, as the user's click does.</summary>
     Public Sub Click(ByVal Control As Control)
         GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Control, {EventArgs.Empty})

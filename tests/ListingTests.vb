@@ -3,10 +3,6 @@ Imports System.Drawing.Imaging
 ''' <summary>What the Sheet Metal Export dialog lists for a part or an assembly.</summary>
 Public Class ListingTests
 
-    Private Shared Function Row(ByVal Form As SheetMetal, ByVal Name As String) As DataGridViewRow
-        Return Form.DataGridView1.Rows.Cast(Of DataGridViewRow)().Single(Function(r) CStr(r.Cells(0).Value) = Name)
-    End Function
-
     Private Shared Function Texts(ByVal Row As DataGridViewRow, ByVal ParamArray Cells As Integer()) As String()
         Return Cells.Select(Function(i) CStr(Row.Cells(i).Value)).ToArray()
     End Function
