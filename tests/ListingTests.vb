@@ -41,6 +41,7 @@ Public Class ListingTests
         ' Cover has no flat pattern, Hinge lies in the library folder, Shelf is excepted from export.
         Assert.Equal({True, False, False, True, True, False}, form.DataGridView1.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CBool(r.Cells(1).Value)))
         Assert.Equal(Color.Gray, Row(form, "Hinge").DefaultCellStyle.ForeColor)
+        Assert.IsAssignableFrom(Of Image)(Row(form, "Cover").Cells(7).Value)
         Assert.Equal(ImageFormat.Png, CType(Row(form, "Bracket").Cells(8).Value, Image).RawFormat)
         Assert.NotEqual(ImageFormat.Png, CType(Row(form, "Cover").Cells(8).Value, Image).RawFormat)
         Assert.Equal("6 Files", form.TSFileStatusExport.Text)
