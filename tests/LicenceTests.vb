@@ -9,6 +9,15 @@ Public Class LicenceTests
         Return Directory.GetFiles(Folder, "*.pdf").Select(AddressOf Path.GetFileName).OrderBy(Function(n) n)
     End Function
 
+    ''' <summary>The dialog on the sample assembly with PDF chosen, exporting into the session's folder.</summary>
+    Private Shared Function PdfToFolder(ByVal s As Session) As SheetMetal
+        Dim form = s.Dialog()
+        form.rbnExportOptionsPDF.Checked = True
+        form.rbnFlatPatternFolder.Checked = True
+        form.txtFlatPatternMap.Text = s.Folder
+        Return form
+    End Function
+
     <Fact>
     Public Sub TheActivationDialogShowsTheSerialAndRefusesWrongKeys()
         Dim form As New Activation()
@@ -34,10 +43,7 @@ Public Class LicenceTests
     <Fact>
     Public Sub PdfExportAsksForActivationWithoutALicence()
         Dim s As New Session("Frame.iam")
-        Dim form = s.Dialog()
-        form.rbnExportOptionsPDF.Checked = True
-        form.rbnFlatPatternFolder.Checked = True
-        form.txtFlatPatternMap.Text = s.Folder
+        Dim form = PdfToFolder(s)
         Dim shown As Form = Nothing
         Answering(Sub() form.btnExportFlatPattern.PerformClick(), Sub(f)
                                                                      shown = f
@@ -52,10 +58,7 @@ Public Class LicenceTests
     <Fact>
     Public Sub PdfsOfAnAssemblysDrawings()
         Dim s As New Session("Frame.iam")
-        Dim form = s.Dialog()
-        form.rbnExportOptionsPDF.Checked = True
-        form.rbnFlatPatternFolder.Checked = True
-        form.txtFlatPatternMap.Text = s.Folder
+        Dim form = PdfToFolder(s)
         Dim messages = Answering(AddressOf form.SheetMetalWrite)
         Assert.Equal({"Bracket.pdf", "Panel.pdf"}, Pdfs(s.Folder))
         Assert.Equal({"PDF written by the CAD host stand-in", "Document: " & s.File("Sub/Panel.dwg"), "Options: All_Color_AS_Black=0"}, System.IO.File.ReadAllLines(s.File("Panel.pdf")))
