@@ -33,7 +33,7 @@ Namespace InventorMatProp2
             Next
         End Sub
 
-        ''' <summary>Hex digits of the processor's family, model, stepping and microcode revision.</summary>
+        ''' <summary>Hex digits of the processor's family, model, stepping and microcode revision, or of its Arm ids.</summary>
         Public ReadOnly Property ProcessorId As String
             Get
                 Dim id = ""
@@ -41,6 +41,12 @@ Namespace InventorMatProp2
                     If Fields.ContainsKey(name) Then id &= CInt(Val(Fields(name))).ToString("X2")
                 Next
                 If Fields.ContainsKey("microcode") Then id &= Fields("microcode").Replace("0x", "").ToUpperInvariant()
+                ' An Arm processor lists none of those, but its implementer, variant, part and revision.
+                For Each name In {"CPU implementer", "CPU variant", "CPU part", "CPU revision"}
+                    If Not Fields.ContainsKey(name) Then Continue For
+                    Dim value = Fields(name)
+                    id &= If(value.StartsWith("0x"), value.Substring(2).ToUpperInvariant(), CInt(Val(value)).ToString("X"))
+                Next
                 Return id
             End Get
         End Property
