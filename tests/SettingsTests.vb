@@ -78,4 +78,20 @@ Public Class SettingsTests
         Assert.Equal("Outline", Session.Settings.ContourLayerName)
         Assert.False(d.Visible)
     End Sub
+
+    <Fact>
+    Public Sub TheFirstExportKeepsTheDefaultSettings()
+        Dim s As New Session("Bracket.ipt")
+        For Each config In Directory.GetFiles(System.Environment.GetFolderPath(System.Environment.SpecialFolder.LocalApplicationData), "user.config", SearchOption.AllDirectories)
+            If config.Contains("InventorMatProp2.Tests") Then System.IO.File.Delete(config)
+        Next
+        Session.Settings.Reload()
+        Dim sheet = s.Dialog()
+        Answering(Sub() sheet.btnExportFlatPattern.PerformClick())
+        sheet.Close()
+        Session.Settings.Reload()
+        Assert.Contains("&OuterProfileLayer=Contour&InteriorProfilesLayer=Contour&OuterProfileLayerColor=255;255;255", System.IO.File.ReadAllLines(s.File("Bracket.dxf"))(2))
+        Assert.Equal(New Object() {"Contour", Color.White, "Etch", Color.Yellow, "File name", True, "Part nr.", False},
+                     {Session.Settings.ContourLayerName, Session.Settings.ContourColor, Session.Settings.BendLayerName, Session.Settings.BendColor, Session.Settings.FileName1, Session.Settings.FileName1Status, Session.Settings.FileName2, Session.Settings.FileName2Status})
+    End Sub
 End Class
