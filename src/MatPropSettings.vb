@@ -245,9 +245,9 @@ Public Class MatPropSettings
 
     End Sub
 
-    Private Sub txtLayerNameContour_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtLayerNameContour.KeyPress
-        ' KeyPress fires before the key changes the text, so this compares the text as it was
-        ' before this keystroke.
+    Private Sub txtLayerNameContour_KeyPress(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtLayerNameContour.TextChanged
+        ' TextChanged fires after the key changes the text, so this compares the text with this
+        ' keystroke in it.
         If txtLayerNameContour.Text = My.Settings.ContourLayerName Then
             Exit Sub
         Else
@@ -256,7 +256,7 @@ Public Class MatPropSettings
         End If
     End Sub
 
-    Private Sub txtLayerNameBend_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtLayerNameBend.KeyPress
+    Private Sub txtLayerNameBend_KeyPress(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtLayerNameBend.TextChanged
         If txtLayerNameBend.Text = My.Settings.BendLayerName Then
             Exit Sub
         Else
@@ -299,7 +299,7 @@ Public Class MatPropSettings
 
     End Sub
 
-    Private Sub txtDOSname_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtDOSname.KeyPress
+    Private Sub txtDOSname_KeyPress(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtDOSname.TextChanged
         If txtDOSname.Text = My.Settings.DOSname Then
             Exit Sub
         Else

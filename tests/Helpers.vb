@@ -79,6 +79,11 @@ Friend Module Modal
         Return Form.DataGridView1.Rows.Cast(Of DataGridViewRow)().Single(Function(r) CStr(r.Cells(0).Value) = Name)
     End Function
 
+    ''' <summary>Hands a control the character message of a key, as the user's keystroke does.</summary>
+    Public Sub Keystroke(ByVal Control As Control, ByVal Key As Char)
+        GetType(Control).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Control, {Message.Create(Control.Handle, &H102, New IntPtr(AscW(Key)), IntPtr.Zero)})
+    End Sub
+
     ''' <summary>Raises a control's Click event, as the user's click does.</summary>
     Public Sub Click(ByVal Control As Control)
         GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Control, {EventArgs.Empty})

@@ -80,6 +80,25 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
+    Public Sub OneKeystrokeInANameLetsItBeSaved()
+        Dim s As New Session("Bracket.ipt")
+        Session.Settings.SetFileName = 2
+        Dim d As New MatPropSettings()
+        Dim enabled As New List(Of Boolean)
+        Answering(Sub() d.ShowDialog(), Sub(f)
+                                            For Each box In {d.txtLayerNameContour, d.txtLayerNameBend, d.txtDOSname}
+                                                box.SelectionStart = box.TextLength
+                                                Keystroke(box, "x"c)
+                                                enabled.Add(d.btnApplySettings.Enabled And d.btnOkSettings.Enabled)
+                                                d.btnApplySettings.PerformClick()
+                                            Next
+                                            d.btnCancelSettings.PerformClick()
+                                        End Sub)
+        Assert.Equal({True, True, True}, enabled)
+        Assert.Equal({"Contourx", "Etchx", "x"}, {Session.Settings.ContourLayerName, Session.Settings.BendLayerName, Session.Settings.DOSname})
+    End Sub
+
+    <Fact>
     Public Sub TheFirstExportKeepsTheDefaultSettings()
         Dim s As New Session("Bracket.ipt")
         For Each config In Directory.GetFiles(System.Environment.GetFolderPath(System.Environment.SpecialFolder.LocalApplicationData), "user.config", SearchOption.AllDirectories)
