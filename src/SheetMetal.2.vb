@@ -174,27 +174,30 @@ Partial Public Class SheetMetal
 
                         Units = SMDef.Thickness.Units
 
+                        If oRefDoc.UnitsOfMeasure.LengthUnits = Inventor.UnitsTypeEnum.kMillimeterLengthUnits Then
+                            ' Inventor API lengths are in centimetres. A 12.5 cm flat length
+                            ' shows as 125 mm at one decimal, or 12.5 × 0.3937 = 4.92 in at
+                            ' two decimals.
+                            Factor = 10
+                            Multi = 1
+                        ElseIf oRefDoc.UnitsOfMeasure.LengthUnits = Inventor.UnitsTypeEnum.kInchLengthUnits Then
+                            Factor = 0.39370078740157477
+                            Multi = 2
+                        Else
+                            ' Any other length unit: the host converts from its centimetres.
+                            Factor = oRefDoc.UnitsOfMeasure.ConvertUnits(1, Inventor.UnitsTypeEnum.kCentimeterLengthUnits, oRefDoc.UnitsOfMeasure.LengthUnits)
+                            Multi = 3
+                        End If
+                        ' Thickness is converted but not rounded. For example, 0.3175 cm ×
+                        ' 0.3937 gives 0.125 in. A part without flat pattern shows it too.
+                        Value = CStr(SMDef.Thickness.Value * Factor) + " " + Units
+
                         'flat
                         Dim Length2 As String
                         If (SMflat Is Nothing) Then
                             Length2 = "N/A"
                         Else
-
-                            If oRefDoc.UnitsOfMeasure.LengthUnits = Inventor.UnitsTypeEnum.kMillimeterLengthUnits Then
-                                ' Inventor API lengths are in centimetres. A 12.5 cm flat length
-                                ' shows as 125 mm at one decimal, or 12.5 × 0.3937 = 4.92 in at
-                                ' two decimals.
-                                Factor = 10
-                                Multi = 1
-                            ElseIf oRefDoc.UnitsOfMeasure.LengthUnits = Inventor.UnitsTypeEnum.kInchLengthUnits Then
-                                Factor = 0.39370078740157477
-                                Multi = 2
-                            End If
-
                             Length2 = CStr(Math.Round(SMDef.FlatPattern.Length * Factor, Multi)) + " x " + CStr(Math.Round(SMDef.FlatPattern.Width * Factor, Multi)) + " " + Units
-                            ' Thickness is converted but not rounded. For example, 0.3175 cm ×
-                            ' 0.3937 gives 0.125 in.
-                            Value = CStr(SMDef.Thickness.Value * Factor) + " " + Units
                         End If
 
                         Dim SMOccurencies As ComponentOccurrencesEnumerator
@@ -484,24 +487,25 @@ Partial Public Class SheetMetal
 
                     Units = SMDef.Thickness.Units
 
+                    If oDoc.UnitsOfMeasure.LengthUnits = Inventor.UnitsTypeEnum.kMillimeterLengthUnits Then
+                        Factor = 10
+                        Multi = 1
+                    ElseIf oDoc.UnitsOfMeasure.LengthUnits = Inventor.UnitsTypeEnum.kInchLengthUnits Then
+                        Factor = 0.39370078740157477
+                        Multi = 2
+                    Else
+                        Factor = oDoc.UnitsOfMeasure.ConvertUnits(1, Inventor.UnitsTypeEnum.kCentimeterLengthUnits, oDoc.UnitsOfMeasure.LengthUnits)
+                        Multi = 3
+                    End If
+                    ' The thickness is shown with or without a flat pattern.
+                    Value = CStr(SMDef.Thickness.Value * Factor) + " " + Units
 
                     'flat
                     Dim Length2 As String
                     If (SMflat Is Nothing) Then
                         Length2 = "N/A"
                     Else
-
-                        If oDoc.UnitsOfMeasure.LengthUnits = Inventor.UnitsTypeEnum.kMillimeterLengthUnits Then
-                            Factor = 10
-                            Multi = 1
-                        ElseIf oDoc.UnitsOfMeasure.LengthUnits = Inventor.UnitsTypeEnum.kInchLengthUnits Then
-                            Factor = 0.39370078740157477
-                            Multi = 2
-                        End If
-
                         Length2 = CStr(Math.Round(SMflat.Length * Factor, Multi)) + " x " + CStr(Math.Round(SMflat.Width * Factor, Multi)) + " " + Units
-                        ' Value and Length2 are set only when a flat pattern exists.
-                        Value = CStr(SMDef.Thickness.Value * Factor) + " " + Units
                     End If
 
                     Dim SMFileName As String

@@ -183,12 +183,12 @@ Partial Public Class SheetMetal
 
                                         Dim newBitmap1 As System.Drawing.Icon = My.Resources.Check2
                                         DataGridView1.Rows(j).Cells(7).Value = newBitmap1.ToBitmap()
-                                        oPartDoc = InventorMatProp2.StandardAddInServer.IV.ActiveDocument
                                         Dim oView As View
                                         oView = InventorMatProp2.StandardAddInServer.IV.ActiveView
                                         oView.GoHome()
-                                        ' Close(True) closes without saving, so the unfold is not
-                                        ' written back to the part file.
+                                        ' Close(True) closes the part's window without saving, so the
+                                        ' unfold is not written back to the part file. oPartDoc stays
+                                        ' the part for the export below.
                                         oPartDoc.Close(True)
                                     End If
 
@@ -230,9 +230,10 @@ Partial Public Class SheetMetal
                                                 & strExtension
 
                                         Catch ex As Exception
-                                            ' Only a message is shown, and processing of this row
-                                            ' continues.
+                                            ' A message is shown, and this row is skipped: it has no
+                                            ' file name.
                                             MessageBox.Show("Custom property " & My.Settings.DOSname & " bestaat niet")
+                                            Continue For
 
                                         End Try
                                     End If
@@ -359,6 +360,8 @@ Partial Public Class SheetMetal
                                             Factor = 10
                                         ElseIf oPartDoc.UnitsOfMeasure.LengthUnits = UnitsTypeEnum.kInchLengthUnits Then
                                             Factor = 0.393700787401575
+                                        Else
+                                            Factor = oPartDoc.UnitsOfMeasure.ConvertUnits(1, UnitsTypeEnum.kCentimeterLengthUnits, oPartDoc.UnitsOfMeasure.LengthUnits)
                                         End If
 
                                         ' The writer opens in append mode and is closed after each
@@ -514,10 +517,12 @@ Partial Public Class SheetMetal
 
                     ElseIf My.Settings.SetFileName = 2 Then
                         Try
-                            ' If the property is missing, the catch below only shows a message.
+                            ' If the property is missing, the catch below shows a message and
+                            ' nothing is exported.
                             custom_name2 = strUnfoldDirectory1 & invCustomPropertySet.Item(My.Settings.DOSname).Value & strExtension
                         Catch ex As Exception
                             MessageBox.Show("Custom property " + My.Settings.DOSname + " bestaat niet")
+                            Exit Sub
                         End Try
 
                     End If

@@ -3,7 +3,7 @@
 ' starting with # are skipped):
 '   Type=SheetMetal | Part | Assembly | Weldment   (a .ipt defaults to Part, a .iam to Assembly)
 '   Revision Number=, Part Number=, Description=, Material=   the iProperties
-'   Units=mm | in            the document's length units (mm when not given)
+'   Units=mm | cm | m | in | ft   the document's length units (mm when not given)
 '   Thickness=0.2            sheet metal: the thickness in cm
 '   FlatSize=12.5 x 8        sheet metal: length x width of the flat pattern in cm
 '   HasFlatPattern=False     sheet metal: not unfolded yet (True when not given)
@@ -15,6 +15,9 @@ Namespace Inventor
     Public Enum UnitsTypeEnum
         kMillimeterLengthUnits
         kInchLengthUnits
+        kCentimeterLengthUnits
+        kMeterLengthUnits
+        kFootLengthUnits
     End Enum
 
     ''' <summary>The documents the host has read, and the ones open in a window, the last one active.</summary>
@@ -93,7 +96,7 @@ Namespace Inventor
             For Each name In {"Part Number", "Description", "Material"}
                 PropertySets.Design.Put(name, Text(name))
             Next
-            If Text("Units") = "in" Then UnitsOfMeasure.LengthUnits = UnitsTypeEnum.kInchLengthUnits
+            UnitsOfMeasure.LengthUnits = UnitsOfMeasure.Named(Text("Units", "mm"))
         End Sub
 
         Friend Function Text(ByVal Name As String, Optional ByVal Otherwise As String = "") As String
@@ -230,7 +233,24 @@ Namespace Inventor
     End Class
 
     Public Class UnitsOfMeasure
+        ' Each length unit by its name in a document file, and its size in centimetres.
+        Private Shared ReadOnly Lengths As New Dictionary(Of String, KeyValuePair(Of UnitsTypeEnum, Double)) From {
+            {"mm", New KeyValuePair(Of UnitsTypeEnum, Double)(UnitsTypeEnum.kMillimeterLengthUnits, 0.1)},
+            {"cm", New KeyValuePair(Of UnitsTypeEnum, Double)(UnitsTypeEnum.kCentimeterLengthUnits, 1)},
+            {"m", New KeyValuePair(Of UnitsTypeEnum, Double)(UnitsTypeEnum.kMeterLengthUnits, 100)},
+            {"in", New KeyValuePair(Of UnitsTypeEnum, Double)(UnitsTypeEnum.kInchLengthUnits, 2.54)},
+            {"ft", New KeyValuePair(Of UnitsTypeEnum, Double)(UnitsTypeEnum.kFootLengthUnits, 30.48)}}
+
         Public Property LengthUnits As UnitsTypeEnum = UnitsTypeEnum.kMillimeterLengthUnits
+
+        Friend Shared Function Named(ByVal Name As String) As UnitsTypeEnum
+            Return Lengths(Name).Key
+        End Function
+
+        ''' <summary>Value in FromUnits expressed in ToUnits, both length units.</summary>
+        Public Function ConvertUnits(ByVal Value As Double, ByVal FromUnits As UnitsTypeEnum, ByVal ToUnits As UnitsTypeEnum) As Double
+            Return Value * Lengths.Values.Single(Function(u) u.Key = FromUnits).Value / Lengths.Values.Single(Function(u) u.Key = ToUnits).Value
+        End Function
     End Class
 
     Public Class PropertySets

@@ -79,6 +79,12 @@ Public Class ExportTests
         Assert.True(System.IO.File.Exists(s.File("out/BRK-7.dxf")))
         Assert.Contains(": Custom property Code bestaat niet", messages)
         form.Close()
+
+        s.Host.Documents.Open(s.File("Plate.ipt"))
+        form = ToFolder(s)
+        Assert.Equal({": Custom property Code bestaat niet"}, Export(form))
+        Assert.False(System.IO.File.Exists(s.File("out/Plate.dxf")))
+        form.Close()
     End Sub
 
     <Fact>

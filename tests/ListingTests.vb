@@ -62,6 +62,23 @@ Public Class ListingTests
     End Sub
 
     <Fact>
+    Public Sub EachRowShowsItsOwnThicknessInItsOwnUnits()
+        Dim s As New Session("Frame.iam")
+        System.IO.File.WriteAllLines(s.File("Tray.ipt"), {"Type=SheetMetal", "Units=cm", "Thickness=0.15", "FlatSize=12.54 x 8.26"})
+        System.IO.File.WriteAllLines(s.File("Trays.iam"), {"Occurrence=Bracket.ipt", "Occurrence=Cover.ipt", "Occurrence=Tray.ipt"})
+        s.Host.Documents.Open(s.File("Trays.iam"))
+        Dim form = s.Dialog()
+        Assert.Equal({"1.5 mm", "N/A"}, Texts(Row(form, "Cover"), 4, 6))
+        Assert.Equal({"0.15 cm", "12.54 x 8.26 cm"}, Texts(Row(form, "Tray"), 4, 6))
+        form.Close()
+
+        s.Host.Documents.Open(s.File("Tray.ipt"))
+        form = s.Dialog()
+        Assert.Equal({"0.15 cm", "12.54 x 8.26 cm"}, Texts(form.DataGridView1.Rows(0), 4, 6))
+        form.Close()
+    End Sub
+
+    <Fact>
     Public Sub TheAllPartsFilterListsEveryPartOutsideTheLibraries()
         Dim s As New Session("Frame.iam")
         Dim form = s.Dialog()
