@@ -84,11 +84,15 @@ Partial Public Class SheetMetal
                                 oDataMedium.FileName = FileName & System.IO.Path.GetFileNameWithoutExtension(StrDwgName) & ".pdf"
 
                                 ' Export data.
-                                oPDFOptions.SaveCopyAs(oDrgDoc, oTransContext, oNameVlMap, oDataMedium)
-
-                                ' True skips saving, so nothing changed in the drawing by opening
-                                ' or exporting it is written back.
-                                oDrgDoc.Close(True)
+                                Try
+                                    oPDFOptions.SaveCopyAs(oDrgDoc, oTransContext, oNameVlMap, oDataMedium)
+                                Finally
+                                    ' True skips saving, so nothing changed in the drawing by
+                                    ' opening or exporting it is written back. A failed export
+                                    ' closes it too.
+                                    oDrgDoc.Close(True)
+                                End Try
+                                FileCount = FileCount + 1
 
                             ElseIf System.IO.File.Exists(sDWG) Then
 
@@ -118,14 +122,14 @@ Partial Public Class SheetMetal
                                 oDataMedium.FileName = FileName & System.IO.Path.GetFileNameWithoutExtension(StrDwgName) & ".pdf"
 
                                 ' Export data.
-                                oPDFOptions.SaveCopyAs(oDrgDoc, oTransContext, oNameVlMap, oDataMedium)
-
-                                oDrgDoc.Close(True)
+                                Try
+                                    oPDFOptions.SaveCopyAs(oDrgDoc, oTransContext, oNameVlMap, oDataMedium)
+                                Finally
+                                    oDrgDoc.Close(True)
+                                End Try
+                                ' Only a written PDF is counted in the message.
+                                FileCount = FileCount + 1
                             End If
-
-                            ' This counts every checked, matching row, whether or not a drawing
-                            ' was found, so the total in the message can exceed the PDFs written.
-                            FileCount = FileCount + 1
                         End If
 
                         ' The bar steps for every matching row, checked or not, so its step count
@@ -181,9 +185,11 @@ Partial Public Class SheetMetal
                 oDataMedium.FileName = FileName & System.IO.Path.GetFileNameWithoutExtension(StrDwgName) & ".pdf"
 
                 ' Export data.
-                oPDFOptions.SaveCopyAs(oDrgDoc, oTransContext, oNameVlMap, oDataMedium)
-
-                oDrgDoc.Close(True)
+                Try
+                    oPDFOptions.SaveCopyAs(oDrgDoc, oTransContext, oNameVlMap, oDataMedium)
+                Finally
+                    oDrgDoc.Close(True)
+                End Try
 
             ElseIf System.IO.File.Exists(sDWG) Then
 
@@ -212,9 +218,11 @@ Partial Public Class SheetMetal
                 oDataMedium.FileName = FileName & System.IO.Path.GetFileNameWithoutExtension(StrDwgName) & ".pdf"
 
                 ' Export data.
-                oPDFOptions.SaveCopyAs(oDrgDoc, oTransContext, oNameVlMap, oDataMedium)
-
-                oDrgDoc.Close(True)
+                Try
+                    oPDFOptions.SaveCopyAs(oDrgDoc, oTransContext, oNameVlMap, oDataMedium)
+                Finally
+                    oDrgDoc.Close(True)
+                End Try
             End If
             TSProgressBar1.PerformStep()
         End If
@@ -486,6 +494,7 @@ Partial Public Class SheetMetal
                     Dim oDrgDoc As DrawingDocument
                     oDrgDoc = InventorMatProp2.StandardAddInServer.IV.Documents.Open(sIDW)
                     Close()
+                    Exit For
 
                 ElseIf System.IO.File.Exists(sDWG) Then
                     Dim oDrgDoc As DrawingDocument

@@ -62,7 +62,7 @@ Public Class LicenceTests
         Dim messages = Answering(AddressOf form.SheetMetalWrite)
         Assert.Equal({"Bracket.pdf", "Panel.pdf"}, Pdfs(s.Folder))
         Assert.Equal({"PDF written by the CAD host stand-in", "Document: " & s.File("Sub/Panel.dwg"), "Options: All_Color_AS_Black=0"}, System.IO.File.ReadAllLines(s.File("Panel.pdf")))
-        Assert.Equal({"MatProp 2011: Finished!" & vbCrLf & "3 file(s) successful copied "}, messages)
+        Assert.Equal({"MatProp 2011: Finished!" & vbCrLf & "2 file(s) successful copied "}, messages)
         Assert.False(form.lblProgressExport.Visible)
         Assert.Equal(s.File("Frame.iam"), s.Host.ActiveDocument.FullFileName)
         form.Close()
