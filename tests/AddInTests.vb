@@ -39,7 +39,7 @@ Public Class AddInTests
         For Each place In {"Assembly/id_TabAssemble", "Assembly/id_TabWeld", "Part/id_TabModel", "Part/id_TabSheetMetal", "Part/id_TabFlatPattern"}
             Dim p = Panel(s.Host, place.Split("/"c)(0), place.Split("/"c)(1))
             Assert.Equal("MatProp", p.DisplayName)
-            Assert.Equal(If(place = "Part/id_TabModel", 0, 1), p.CommandControls.Count)
+            Assert.Equal(1, p.CommandControls.Count)
         Next
 
         Dim again As New Inventor.Application
@@ -68,9 +68,9 @@ Public Class AddInTests
         ui.ResetCommandBars()
         Assert.Equal("Export Flat Pattern to DXF/DWG or STEP", env.PanelBar.DefaultCommandBar.Controls(0).InternalName)
         ui.ResetEnvironments()
-        Assert.Equal({ui.CommandBars.Item("UISampleRegular")}, env.PanelBar.CommandBarList)
+        Assert.Equal({ui.CommandBars.Item("MatProp Regular")}, env.PanelBar.CommandBarList)
         ui.ResetEnvironments()
-        Assert.Equal(1, ui.CommandBars.Cast(Of CommandBar)().Count(Function(b) b.InternalName = "UISampleRegular"))
+        Assert.Equal(1, ui.CommandBars.Count)
 
         Dim r As New Session("Frame.iam")
         r.Host.UserInterfaceManager.ResetRibbonInterface()
@@ -92,15 +92,16 @@ Public Class AddInTests
     <Fact>
     Public Sub TheDxfExportButtonOpensTheDialogModalToTheHostWindow()
         Dim s As New Session("Bracket.ipt")
-        Dim shown As Form = Nothing, modal = False
+        Dim shown As Form = Nothing, owner As Form = Nothing, modal = False
         Answering(Sub() s.Host.CommandManager.ControlDefinitions.Item("Export Flat Pattern to DXF/DWG or STEP").Execute(),
                   Sub(f)
                       shown = f
                       modal = f.Modal
+                      owner = f.Owner
                       f.Close()
                   End Sub)
         Assert.IsType(Of SheetMetal)(shown)
         Assert.True(modal)
-        Assert.Same(s.Host.MainFrame, shown.Owner)
+        Assert.Same(s.Host.MainFrame, owner)
     End Sub
 End Class

@@ -152,6 +152,7 @@ Public Class StandardAddInServer
         ' handler. True, True asks for the large icon with its text shown.
         asmMiscPanel.CommandControls.AddButton(m_MatPropSheetMetalButtonDef, True, True, "", False)
         weldPanel.CommandControls.AddButton(m_MatPropSheetMetalButtonDef, True, True, "", False)
+        prtMiscPanel.CommandControls.AddButton(m_MatPropSheetMetalButtonDef, True, True, "", False)
         shtmtlMiscPanel1.CommandControls.AddButton(m_MatPropSheetMetalButtonDef, True, True, "", False)
         flatpatternPanel1.CommandControls.AddButton(m_MatPropSheetMetalButtonDef, True, True, "", False)
 
@@ -187,7 +188,7 @@ Public Class StandardAddInServer
         ' Item throws when the bar does not exist. The empty Catch leaves newCommandBar as
         ' Nothing, so it is created below.
         Try
-            newCommandBar = uiMgr.CommandBars.Item("UISampleRegular") 'See if command bar exists, if so nab it to add buttons (this'll be rare)
+            newCommandBar = uiMgr.CommandBars.Item("MatProp Regular") 'See if command bar exists, if so nab it to add buttons (this'll be rare)
         Catch e As Exception
         End Try
 
@@ -212,7 +213,13 @@ Public Class StandardAddInServer
         Marshal.FinalReleaseComObject(m_MatPropSheetMetalButtonDef)
         m_MatPropSheetMetalButtonDef = Nothing
 
-        Marshal.FinalReleaseComObject(m_userInterfaceEvents)
+        ' The event objects are unhooked (set to Nothing) before they are released.
+        Dim appEvents As Inventor.ApplicationEvents = m_appEvents
+        Dim userInterfaceEvents As Inventor.UserInterfaceEvents = m_userInterfaceEvents
+        m_appEvents = Nothing
+        m_userInterfaceEvents = Nothing
+        Marshal.FinalReleaseComObject(appEvents)
+        Marshal.FinalReleaseComObject(userInterfaceEvents)
 
         Marshal.FinalReleaseComObject(IV)
 
@@ -346,9 +353,11 @@ Public Class StandardAddInServer
     'Click on Button
     Private Sub m_MatPropSheetMetalButtonDef_OnExecute(ByVal Context As Inventor.NameValueMap) Handles m_MatPropSheetMetalButtonDef.OnExecute
 
-        ' A new form is created on each click. ShowDialog blocks until it closes.
+        ' A new form is created on each click. ShowDialog blocks until it closes; the form is then
+        ' disposed.
         Dim oForm As New SheetMetal()
         oForm.ShowDialog(New WindowWrapper(IV.MainFrameHWND))
+        oForm.Dispose()
     End Sub
 
 
@@ -392,9 +401,9 @@ Public Class StandardAddInServer
         Dim selectCommandBar As Inventor.CommandBar
         ' Item throws when the bar is missing, so the Catch creates it instead.
         Try
-            selectCommandBar = uiManager.CommandBars.Item("UISampleRegular")
+            selectCommandBar = uiManager.CommandBars.Item("MatProp Regular")
         Catch ex As Exception
-            selectCommandBar = uiManager.CommandBars.Add("Inventor Classic User Interface Demo", "UISampleRegular",
+            selectCommandBar = uiManager.CommandBars.Add("MatProp Classic", "MatProp Regular",
                                                          CommandBarTypeEnum.kRegularCommandBar, m_ClientID)
         End Try
 
