@@ -620,4 +620,57 @@ Partial Class SheetMetal
 
     End Sub
 
+    Friend WithEvents fdbFlatPatternExport As System.Windows.Forms.FolderBrowserDialog
+    Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
+    Friend WithEvents TSFileStatusExport As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents TSProgressBar1 As System.Windows.Forms.ToolStripProgressBar
+    Friend WithEvents grpExportProperties As System.Windows.Forms.GroupBox
+    Friend WithEvents chkExceptFromExport As System.Windows.Forms.CheckBox
+    Friend WithEvents chkPolyLine As System.Windows.Forms.CheckBox
+    Friend WithEvents chkEnableFeatureLines As System.Windows.Forms.CheckBox
+    Friend WithEvents chkEnableBendLines As System.Windows.Forms.CheckBox
+    Friend WithEvents lblProgressExport As System.Windows.Forms.Label
+    Friend WithEvents GroupBox7 As System.Windows.Forms.GroupBox
+    Friend WithEvents chkCreateCSV As System.Windows.Forms.CheckBox
+    Friend WithEvents picSheetMetal As System.Windows.Forms.PictureBox
+    Friend WithEvents rbnExportOptionsSTEP As System.Windows.Forms.RadioButton
+    Friend WithEvents rbnExportOptionsDWG As System.Windows.Forms.RadioButton
+    Friend WithEvents rbnExportOptionsDXF As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBox6 As System.Windows.Forms.GroupBox
+    Friend WithEvents txtFlatPatternSubFolder As System.Windows.Forms.TextBox
+    Friend WithEvents chkFlatPatternSubFolders As System.Windows.Forms.CheckBox
+    Friend WithEvents rbnFlatPatternLocation As System.Windows.Forms.RadioButton
+    Friend WithEvents rbnFlatPatternFolder As System.Windows.Forms.RadioButton
+    Friend WithEvents txtFlatPatternMap As System.Windows.Forms.TextBox
+    Friend WithEvents btnFlatPatternMap As System.Windows.Forms.Button
+    Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
+    Friend WithEvents btnApply As System.Windows.Forms.Button
+    Friend WithEvents btnCancel As System.Windows.Forms.Button
+    Friend WithEvents btnExportFlatPattern As System.Windows.Forms.Button
+    Friend WithEvents ToolStripStatusLabel1 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents grpFilename As System.Windows.Forms.GroupBox
+    Friend WithEvents btnOpenFlatPatternFolder As System.Windows.Forms.Button
+    Friend WithEvents LinkLabel1 As System.Windows.Forms.LinkLabel
+    Friend WithEvents btnHelp As System.Windows.Forms.Button
+    Friend WithEvents chkSelectAll As System.Windows.Forms.CheckBox
+    Friend WithEvents rbnExportOptionsPDF As System.Windows.Forms.RadioButton
+    Friend WithEvents cmsSheetMetal As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents tsmiOpenPart As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiOpenDrawing As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsmiUpdateExtends As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents TSL1 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents tsImage1 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents tsCB0 As System.Windows.Forms.ToolStripComboBox
+    Friend WithEvents ToolStripDropDownButton1 As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents ExportMaterialToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents SettingsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripDropDownButton2 As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents AboutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents txtCSVfilename As System.Windows.Forms.TextBox
+    Friend WithEvents chkOverwriteFiles As System.Windows.Forms.CheckBox
 End Class
