@@ -9,26 +9,23 @@ Partial Public Class SheetMetal
 
     Public Sub SheetMetalWrite()
 
-        Dim c As Long
-        Dim d As Long
-        Dim o As Integer
-        Dim p As Integer
+        Dim CopiedCount As Long
+        Dim FailedCount As Long
 
         Dim oTranAddIn As Inventor.TranslatorAddIn
         ' The STEP translator is looked up once, up front. Only the .stp branches use it; DXF and
         ' DWG go through the part's DataIO instead.
         oTranAddIn = InventorMatProp2.StandardAddInServer.IV.ApplicationAddIns.ItemById("{90AF7F40-0C01-11D5-8E83-0010B541CD80}")   'STEP translator
 
-        Dim TextToExtract As String
-        Dim TextToExtract2 As String
+        Dim DataIOFormat As String
+        Dim DataIOFormatAndOptions As String
         Dim ContourColor As String
         Dim BendColor As String
         Dim strExtension As String
         Dim NotCopiedCount As String
         Dim oDataIO As Inventor.DataIO
 
-        p = 0
-        d = 0
+        FailedCount = 0
 
         Dim NotCopiedFiles As String = Nothing
         Dim NotCopiedMessage As String = Nothing
@@ -38,14 +35,13 @@ Partial Public Class SheetMetal
         ContourColor = My.Settings.ContourColor.R.ToString & ";" & My.Settings.ContourColor.G.ToString & ";" & My.Settings.ContourColor.B.ToString
         BendColor = My.Settings.BendColor.R.ToString & ";" & My.Settings.BendColor.G.ToString & ";" & My.Settings.BendColor.B.ToString
 
-        TextToExtract = Nothing
+        DataIOFormat = Nothing
         strExtension = Nothing
-        Dim oSMStyle As SheetMetalStyle = Nothing
         Dim oSMDefinition As SheetMetalComponentDefinition = Nothing
 
         ' The CSV always lands in the chosen export folder, even when flat patterns go next to
         ' each part. For example, "D:\Out" and "list" give "D:\Out\list.csv".
-        Dim txt2 As String = txtFlatPatternMap.Text & "\" & txtCSVfilename.Text & ".csv"
+        Dim CsvFileName As String = txtFlatPatternMap.Text & "\" & txtCSVfilename.Text & ".csv"
 
         If InventorMatProp2.StandardAddInServer.IV.ActiveEditDocument.DocumentType = DocumentTypeEnum.kAssemblyDocumentObject Then    'active document is assembly
 
@@ -55,16 +51,7 @@ Partial Public Class SheetMetal
             Dim oAssemDoc As AssemblyDocument
             oAssemDoc = InventorMatProp2.StandardAddInServer.IV.ActiveEditDocument
             oRefDocs = oAssemDoc.AllReferencedDocuments
-            Dim i As Integer
-            Dim sb As StreamWriter
-
-            For i = 0 To DataGridView1.RowCount - 1
-                If DataGridView1.Rows(i).Cells(1).Value = True Then
-
-                    p += 1
-
-                End If
-            Next
+            Dim csvWriter As StreamWriter
 
             ' This holds one slot per grid row, indexed by row number, plus one spare because VB
             ' array bounds are inclusive. It records every target path written in this run so
@@ -74,9 +61,9 @@ Partial Public Class SheetMetal
             If chkCreateCSV.Checked = True Then
                 ' Append is False, so each run starts a fresh CSV with just the header. The data
                 ' rows are appended later, one per exported part.
-                sb = New StreamWriter(txt2, False)
-                sb.WriteLine("Part Number" & ";" & "Revision" & ";" & "Qty" & ";" & "Material" & ";" & "Thickness" & ";" & "Dimensions")
-                sb.Close()
+                csvWriter = New StreamWriter(CsvFileName, False)
+                csvWriter.WriteLine("Part Number" & ";" & "Revision" & ";" & "Qty" & ";" & "Material" & ";" & "Thickness" & ";" & "Dimensions")
+                csvWriter.Close()
 
             End If
 
@@ -86,10 +73,10 @@ Partial Public Class SheetMetal
                 ' the assembly is skipped and does not move the progress bar.
                 If oPartDoc.SubType = "{9C464203-9BAE-11D3-8BAD-0060B0CE6BB4}" Then
 
-                    Dim custom_name2 As String = Nothing
+                    Dim ExportFileName As String = Nothing
                     Dim PartNr As String
                     Dim ActPartFullFileName As String
-                    Dim strUnfoldDirectory1 As String
+                    Dim strUnfoldDirectory As String
 
                     ' This set supplies the "Part Number" value used in file names.
                     opropset_project1 = oPartDoc.PropertySets.Item("{32853F0F-3444-11D1-9E93-0060B03C1CA6}")
@@ -104,7 +91,7 @@ Partial Public Class SheetMetal
 
                     If oSMDefinition IsNot Nothing Then
 
-                        Dim strActDocumentName2 As String = System.IO.Path.GetFileNameWithoutExtension(ActPartFullFileName)
+                        Dim strActDocumentName As String = System.IO.Path.GetFileNameWithoutExtension(ActPartFullFileName)
                         oDataIO = oSMDefinition.DataIO
 
                         If rbnFlatPatternLocation.Checked = True Then
@@ -121,11 +108,11 @@ Partial Public Class SheetMetal
                                     MessageBox.Show("No export folder!", "FlatPattern export", MessageBoxButtons.OK, MessageBoxIcon.Information)
                                     Exit Sub
                                 Else
-                                    strUnfoldDirectory1 = System.IO.Path.GetDirectoryName(ActPartFullFileName) & "\" & txtFlatPatternSubFolder.Text & "\"
+                                    strUnfoldDirectory = System.IO.Path.GetDirectoryName(ActPartFullFileName) & "\" & txtFlatPatternSubFolder.Text & "\"
                                 End If
 
                             Else
-                                strUnfoldDirectory1 = System.IO.Path.GetDirectoryName(ActPartFullFileName) & "\"
+                                strUnfoldDirectory = System.IO.Path.GetDirectoryName(ActPartFullFileName) & "\"
                             End If
 
                         Else
@@ -137,7 +124,7 @@ Partial Public Class SheetMetal
                                 MessageBox.Show("Export folder does not exist", "FlatPattern export", MessageBoxButtons.OK, MessageBoxIcon.Information)
                                 Exit Sub
                             Else
-                                strUnfoldDirectory1 = txtFlatPatternMap.Text & "\"
+                                strUnfoldDirectory = txtFlatPatternMap.Text & "\"
 
                             End If
 
@@ -146,25 +133,25 @@ Partial Public Class SheetMetal
                         If rbnExportOptionsDXF.Checked = True Then    'DXF
                             ' The text before "?" names the DataIO format, and the "&Key=Value"
                             ' pairs appended below are its options.
-                            TextToExtract = "FLAT PATTERN DXF?AcadVersion=R12"
+                            DataIOFormat = "FLAT PATTERN DXF?AcadVersion=R12"
                             strExtension = ".dxf"
                         ElseIf rbnExportOptionsDWG.Checked = True Then    'DWG
-                            TextToExtract = "FLAT PATTERN DWG?AcadVersion=2000"
+                            DataIOFormat = "FLAT PATTERN DWG?AcadVersion=2000"
                             strExtension = ".dwg"
                         ElseIf rbnExportOptionsSTEP.Checked = True Then
-                            ' STEP leaves TextToExtract unset because the translator path below
+                            ' STEP leaves DataIOFormat unset because the translator path below
                             ' never uses the option string.
                             strExtension = ".stp"
                         ElseIf rbnExportOptionsPDF.Checked = True Then
                             ' PDF output is handed entirely to GeneratePDF with this first part's
                             ' folder, and the method returns. The part loop does not continue.
-                            GeneratePDF(strUnfoldDirectory1)
+                            GeneratePDF(strUnfoldDirectory)
                             Exit Sub
                         End If
 
                         ' This is rebuilt for every part, so options added for one grid row do not
                         ' carry over to the next part.
-                        TextToExtract2 = TextToExtract & _
+                        DataIOFormatAndOptions = DataIOFormat & _
                         "&OuterProfileLayer=" & My.Settings.ContourLayerName & "&InteriorProfilesLayer=" & My.Settings.ContourLayerName & "&OuterProfileLayerColor=" & ContourColor & "&InteriorProfilesLayerColor=" & ContourColor & "&SimplifySplines=True" & _
                         "&MergeOuterContour=True" & "&RebaseGeometry=True"
 
@@ -181,11 +168,8 @@ Partial Public Class SheetMetal
                                     If oSMDefinition.HasFlatPattern = False Then
                                         oSMDefinition.Unfold()
 
-                                        Dim newBitmap1 As System.Drawing.Icon = My.Resources.Check2
-                                        DataGridView1.Rows(j).Cells(7).Value = newBitmap1.ToBitmap()
-                                        Dim oView As View
-                                        oView = InventorMatProp2.StandardAddInServer.IV.ActiveView
-                                        oView.GoHome()
+                                        DataGridView1.Rows(j).Cells(7).Value = My.Resources.Check2.ToBitmap()
+                                        InventorMatProp2.StandardAddInServer.IV.ActiveView.GoHome()
                                         ' Close(True) closes the part's window without saving, so the
                                         ' unfold is not written back to the part file. oPartDoc stays
                                         ' the part for the export below.
@@ -198,34 +182,33 @@ Partial Public Class SheetMetal
                                     ' custom property named by DOSname.
                                     If My.Settings.SetFileName = 1 Then
 
-                                        Dim ThicknessDXF As String
-                                        Dim MaterialnameDXF As String
                                         Dim DimensionDXF As String
+                                        Dim MaterialnameDXF As String
                                         Dim QuantityDXF As String
-                                        Dim MaterialnameDXF_NoSpace As String
+                                        Dim RevisionDXF As String
+                                        Dim ThicknessDXF As String
 
-                                        QuantityDXF = DataGridView1.Rows(j).Cells(2).Value
+                                        RevisionDXF = DataGridView1.Rows(j).Cells(2).Value
                                         MaterialnameDXF = DataGridView1.Rows(j).Cells(5).Value
                                         ' Replace starting at 1 removes every space. For example,
                                         ' "2 mm" becomes "2mm".
-                                        MaterialnameDXF_NoSpace = Replace(DataGridView1.Rows(j).Cells(4).Value, " ", "", 1)
-                                        DimensionDXF = DataGridView1.Rows(j).Cells(3).Value & "x"
-                                        ThicknessDXF = Replace(DataGridView1.Rows(j).Cells(6).Value, " ", "", 1)
+                                        ThicknessDXF = Replace(DataGridView1.Rows(j).Cells(4).Value, " ", "", 1)
+                                        QuantityDXF = DataGridView1.Rows(j).Cells(3).Value & "x"
+                                        DimensionDXF = Replace(DataGridView1.Rows(j).Cells(6).Value, " ", "", 1)
 
-                                        custom_name2 = FileName2(strActDocumentName2, PartNr, QuantityDXF, MaterialnameDXF, MaterialnameDXF_NoSpace, DimensionDXF, ThicknessDXF)
+                                        ExportFileName = FileName2(strActDocumentName, PartNr, RevisionDXF, MaterialnameDXF, ThicknessDXF, QuantityDXF, DimensionDXF)
                                         ' One leading underscore is dropped. For example,
                                         ' "_P100_2" becomes "P100_2".
-                                        If custom_name2.StartsWith("_") = True Then
-                                            Dim s As Long = Len(custom_name2) - 1
-                                            custom_name2 = Strings.Right(custom_name2, s)
+                                        If ExportFileName.StartsWith("_") = True Then
+                                            ExportFileName = Strings.Right(ExportFileName, Len(ExportFileName) - 1)
                                         End If
 
-                                        custom_name2 = strUnfoldDirectory1 & custom_name2 & strExtension
+                                        ExportFileName = strUnfoldDirectory & ExportFileName & strExtension
                                     ElseIf My.Settings.SetFileName = 0 Then
-                                        custom_name2 = strUnfoldDirectory1 & strActDocumentName2 & strExtension
+                                        ExportFileName = strUnfoldDirectory & strActDocumentName & strExtension
                                     ElseIf My.Settings.SetFileName = 2 Then
                                         Try
-                                            custom_name2 = strUnfoldDirectory1 _
+                                            ExportFileName = strUnfoldDirectory _
                                                 & invCustomPropertySet.Item(My.Settings.DOSname).Value _
                                                 & strExtension
 
@@ -243,26 +226,26 @@ Partial Public Class SheetMetal
                                     ' setting and column 11 of this row are on.
                                     If My.Settings.SetPolyline = True Then
                                         If DataGridView1.Rows(j).Cells(11).Value = True Then
-                                            TextToExtract2 = TextToExtract2 & "&MergeProfilesIntoPolyline=True"
+                                            DataIOFormatAndOptions = DataIOFormatAndOptions & "&MergeProfilesIntoPolyline=True"
                                         End If
                                     End If
 
                                     If DataGridView1.Rows(j).Cells(9).Value = True Then
-                                        TextToExtract2 = TextToExtract2 & "&BendUpLayer=" & My.Settings.BendLayerName & "&BendDownLayer=" & My.Settings.BendLayerName & "&BendDownLayerColor=" & BendColor & "&BendUpLayerColor=" & BendColor
+                                        DataIOFormatAndOptions = DataIOFormatAndOptions & "&BendUpLayer=" & My.Settings.BendLayerName & "&BendDownLayer=" & My.Settings.BendLayerName & "&BendDownLayerColor=" & BendColor & "&BendUpLayerColor=" & BendColor
                                     End If
                                     ' When column 10 is ticked, feature profiles move onto the
                                     ' bend layer and stay visible. Otherwise they are added to the
                                     ' hidden IV_ layers along with bends and tool centres.
                                     If DataGridView1.Rows(j).Cells(10).Value = True Then
-                                        TextToExtract2 = TextToExtract2 & "&InvisibleLayers=IV_BEND;IV_BEND_DOWN;IV_TOOL_CENTER;IV_TOOL_CENTER_DOWN;IV_ARC_CENTERS;IV_TANGENT;IV_UNCONSUMED_SKETCHES" & "&FeatureProfilesUpLayer=" & My.Settings.BendLayerName & "&FeatureProfilesDownLayer=" & My.Settings.BendLayerName & _
+                                        DataIOFormatAndOptions = DataIOFormatAndOptions & "&InvisibleLayers=IV_BEND;IV_BEND_DOWN;IV_TOOL_CENTER;IV_TOOL_CENTER_DOWN;IV_ARC_CENTERS;IV_TANGENT;IV_UNCONSUMED_SKETCHES" & "&FeatureProfilesUpLayer=" & My.Settings.BendLayerName & "&FeatureProfilesDownLayer=" & My.Settings.BendLayerName & _
                                         "&FeatureProfilesUpLayerColor=" & BendColor & "&FeatureProfilesDownLayerColor=" & BendColor
 
                                     Else
-                                        TextToExtract2 = TextToExtract2 & "&InvisibleLayers=IV_TANGENT;IV_ARC_CENTERS;IV_BEND;IV_BEND_DOWN;IV_TOOL_CENTER;IV_TOOL_CENTER_DOWN;IV_FEATURE_PROFILES;IV_FEATURE_PROFILES_DOWN;IV_UNCONSUMED_SKETCHES"
+                                        DataIOFormatAndOptions = DataIOFormatAndOptions & "&InvisibleLayers=IV_TANGENT;IV_ARC_CENTERS;IV_BEND;IV_BEND_DOWN;IV_TOOL_CENTER;IV_TOOL_CENTER_DOWN;IV_FEATURE_PROFILES;IV_FEATURE_PROFILES_DOWN;IV_UNCONSUMED_SKETCHES"
                                     End If
 
                                     lblProgressExport.Visible = True
-                                    lblProgressExport.Text = "File: " & custom_name2
+                                    lblProgressExport.Text = "File: " & ExportFileName
                                     lblProgressExport.Refresh()
 
                                     'COMPARE FILE NAMES WITH THE FILES ALREADY EXPORTED
@@ -270,7 +253,7 @@ Partial Public Class SheetMetal
                                         ' The run is cancelled at the first repeated target path,
                                         ' before anything is written for it. Files already written
                                         ' for earlier rows stay on disk.
-                                        If Not custom_name2 = pPath(k) Then
+                                        If Not ExportFileName = pPath(k) Then
 
                                             'GOOD no matching file path
                                         Else
@@ -282,7 +265,7 @@ Partial Public Class SheetMetal
                                         End If
                                     Next
                                     'END COMPARE
-                                    pPath(j) = custom_name2
+                                    pPath(j) = ExportFileName
 
                                     If strExtension = ".stp" Then
                                         Dim oContext As Inventor.TranslationContext
@@ -301,28 +284,28 @@ Partial Public Class SheetMetal
                                             oContext.Type = IOMechanismEnum.kFileBrowseIOMechanism
 
                                             oDataMedium = InventorMatProp2.StandardAddInServer.IV.TransientObjects.CreateDataMedium
-                                            oDataMedium.FileName = custom_name2
+                                            oDataMedium.FileName = ExportFileName
 
                                             ' The old file is deleted before writing. A read-only
                                             ' or locked file therefore fails in the Delete call,
                                             ' and the catch lists it under not copied.
-                                            If System.IO.File.Exists(custom_name2) = True Then
+                                            If System.IO.File.Exists(ExportFileName) = True Then
 
                                                 If chkOverwriteFiles.Checked = True Then
 
                                                     Try
-                                                        System.IO.File.Delete(custom_name2)
+                                                        System.IO.File.Delete(ExportFileName)
                                                         oTranAddIn.SaveCopyAs(oPartDoc, oContext, oOptions, oDataMedium)
                                                     Catch exe As Exception
-                                                        NotCopiedFiles = NotCopiedFiles & vbCrLf & strActDocumentName2 & strExtension
-                                                        d = d + 1
+                                                        NotCopiedFiles = NotCopiedFiles & vbCrLf & strActDocumentName & strExtension
+                                                        FailedCount = FailedCount + 1
 
                                                     End Try
                                                 Else
                                                     ' When overwriting is off, the existing file is
-                                                    ' kept. Lowering c here cancels the c += 1 below, so
+                                                    ' kept. Lowering CopiedCount here cancels the CopiedCount += 1 below, so
                                                     ' the skipped file is not counted as copied.
-                                                    c = c - 1
+                                                    CopiedCount = CopiedCount - 1
                                                 End If
                                             Else
                                                 oTranAddIn.SaveCopyAs(oPartDoc, oContext, oOptions, oDataMedium)
@@ -331,23 +314,23 @@ Partial Public Class SheetMetal
                                         End If
 
                                     Else
-                                        If System.IO.File.Exists(custom_name2) = True Then
+                                        If System.IO.File.Exists(ExportFileName) = True Then
 
                                             If chkOverwriteFiles.Checked = True Then
 
                                                 Try
-                                                    System.IO.File.Delete(custom_name2)
-                                                    oDataIO.WriteDataToFile(TextToExtract2, custom_name2)
+                                                    System.IO.File.Delete(ExportFileName)
+                                                    oDataIO.WriteDataToFile(DataIOFormatAndOptions, ExportFileName)
                                                 Catch exe As Exception
-                                                    NotCopiedFiles = NotCopiedFiles & vbCrLf & strActDocumentName2 & strExtension
-                                                    d = d + 1
+                                                    NotCopiedFiles = NotCopiedFiles & vbCrLf & strActDocumentName & strExtension
+                                                    FailedCount = FailedCount + 1
 
                                                 End Try
                                             Else
-                                                c = c - 1
+                                                CopiedCount = CopiedCount - 1
                                             End If
                                         Else
-                                            oDataIO.WriteDataToFile(TextToExtract2, custom_name2)
+                                            oDataIO.WriteDataToFile(DataIOFormatAndOptions, ExportFileName)
                                         End If
                                     End If
 
@@ -367,48 +350,47 @@ Partial Public Class SheetMetal
                                         ' The writer opens in append mode and is closed after each
                                         ' row. Rows already written stay in the file even if a
                                         ' later part fails.
-                                        sb = New StreamWriter(txt2, True)
+                                        csvWriter = New StreamWriter(CsvFileName, True)
 
-                                        sb.WriteLine(DataGridView1.Rows(j).Cells(0).Value & ";" & _
+                                        csvWriter.WriteLine(DataGridView1.Rows(j).Cells(0).Value & ";" & _
                                                      DataGridView1.Rows(j).Cells(2).Value & ";" & _
                                                      DataGridView1.Rows(j).Cells(3).Value & ";" & _
                                                      DataGridView1.Rows(j).Cells(5).Value & ";" & _
                                                      oSMDefinition.Thickness.Value * Factor & ";" & _
                                                      DataGridView1.Rows(j).Cells(6).Value)
 
-                                        sb.Close()
+                                        csvWriter.Close()
 
                                     End If
 
                                     ' This is reached after a failed overwrite as well, which is
-                                    ' why the summary subtracts d.
-                                    c += 1
+                                    ' why the summary subtracts FailedCount.
+                                    CopiedCount += 1
 
                                 End If
                             End If
                         Next
                         ' The bar advances once per sheet-metal document, whether or not any grid
                         ' row matched it.
-                        o += 1
                         TSProgressBar1.PerformStep()
                     End If
                 End If
             Next
 
             'PRINT RESULT
-            If d = 0 Then
+            If FailedCount = 0 Then
                 NotCopiedCount = ""
             Else
-                NotCopiedCount = d
+                NotCopiedCount = FailedCount
                 NotCopiedMessage = " file(s) not copied (file is read-only or in use):"
 
             End If
 
             btnOpenFlatPatternFolder.Enabled = True
             lblProgressExport.Text = "Export finished"
-            ' The success count is c minus d because failed overwrites were still counted in c.
-            ' For example, with c = 5 and d = 1 the message reports 4 files.
-            MessageBox.Show("Finished!" & vbCrLf & (c - d) & " file(s) successful copied " & vbCrLf & vbCrLf & NotCopiedCount & NotCopiedMessage & vbCrLf & NotCopiedFiles, "MatProp 2011", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            ' The success count is CopiedCount minus FailedCount because failed overwrites were still
+            ' counted in CopiedCount. For example, 5 minus 1 reports 4 files.
+            MessageBox.Show("Finished!" & vbCrLf & (CopiedCount - FailedCount) & " file(s) successful copied " & vbCrLf & vbCrLf & NotCopiedCount & NotCopiedMessage & vbCrLf & NotCopiedFiles, "MatProp 2011", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
             TSProgressBar1.Value = 0
             lblProgressExport.Visible = False
@@ -421,7 +403,7 @@ Partial Public Class SheetMetal
 
                 'ONLY EXPORT ACTIVE PART!!!
 
-                Dim custom_name2 As String = Nothing
+                Dim ExportFileName As String = Nothing
                 Dim PartNr As String
                 Dim ActPartFullFileName As String
 
@@ -433,11 +415,10 @@ Partial Public Class SheetMetal
 
                 If oSMDefinition IsNot Nothing Then
 
-                    Dim oSMFlatPattern As FlatPattern = oSMDefinition.FlatPattern
-                    Dim strActDocumentName2 As String = System.IO.Path.GetFileNameWithoutExtension(ActPartFullFileName)
+                    Dim strActDocumentName As String = System.IO.Path.GetFileNameWithoutExtension(ActPartFullFileName)
                     oDataIO = oSMDefinition.DataIO
 
-                    Dim strUnfoldDirectory1 As String
+                    Dim strUnfoldDirectory As String
 
                     If rbnFlatPatternLocation.Checked = True Then
 
@@ -447,9 +428,9 @@ Partial Public Class SheetMetal
                                 Directory.CreateDirectory(System.IO.Path.GetDirectoryName(ActPartFullFileName) & "\" & txtFlatPatternSubFolder.Text)
                             End If
 
-                            strUnfoldDirectory1 = System.IO.Path.GetDirectoryName(ActPartFullFileName) & "\" & txtFlatPatternSubFolder.Text & "\"
+                            strUnfoldDirectory = System.IO.Path.GetDirectoryName(ActPartFullFileName) & "\" & txtFlatPatternSubFolder.Text & "\"
                         Else
-                            strUnfoldDirectory1 = System.IO.Path.GetDirectoryName(ActPartFullFileName) & "\"
+                            strUnfoldDirectory = System.IO.Path.GetDirectoryName(ActPartFullFileName) & "\"
 
                         End If
 
@@ -463,7 +444,7 @@ Partial Public Class SheetMetal
                             Exit Sub
 
                         Else
-                            strUnfoldDirectory1 = txtFlatPatternMap.Text & "\"
+                            strUnfoldDirectory = txtFlatPatternMap.Text & "\"
                             btnOpenFlatPatternFolder.Enabled = True
 
                         End If
@@ -471,20 +452,20 @@ Partial Public Class SheetMetal
                     End If
 
                     If rbnExportOptionsDXF.Checked = True Then    'DXF
-                        TextToExtract = "FLAT PATTERN DXF?AcadVersion=R12"
+                        DataIOFormat = "FLAT PATTERN DXF?AcadVersion=R12"
                         strExtension = ".dxf"
                     ElseIf rbnExportOptionsDWG.Checked = True Then    'DWG
-                        TextToExtract = "FLAT PATTERN DWG?AcadVersion=2000"
+                        DataIOFormat = "FLAT PATTERN DWG?AcadVersion=2000"
                         strExtension = ".dwg"
                     ElseIf rbnExportOptionsSTEP.Checked = True Then
                         strExtension = ".stp"
                     Else
                         ' Any choice other than DXF, DWG or STEP falls through to PDF.
-                        GeneratePDF(strUnfoldDirectory1)
+                        GeneratePDF(strUnfoldDirectory)
                         Exit Sub
                     End If
 
-                    TextToExtract2 = TextToExtract & _
+                    DataIOFormatAndOptions = DataIOFormat & _
                     "&OuterProfileLayer=" & My.Settings.ContourLayerName & "&InteriorProfilesLayer=" & My.Settings.ContourLayerName & "&OuterProfileLayerColor=" & ContourColor & "&InteriorProfilesLayerColor=" & ContourColor & "&SimplifySplines=True" & _
                     "&MergeOuterContour=True" & "&RebaseGeometry=True"
                     'END EXPORT SETTINGS
@@ -492,34 +473,33 @@ Partial Public Class SheetMetal
 
                     If My.Settings.SetFileName = 1 Then
 
+                        Dim RevisionDXF As String
+                        Dim DimensionDXF As String
+                        Dim MaterialnameDXF As String
                         Dim QuantityDXF As String
                         Dim ThicknessDXF As String
-                        Dim MaterialnameDXF As String
-                        Dim DimensionDXF As String
-                        Dim MaterialnameDXF_NoSpace As String
 
-                        QuantityDXF = DataGridView1.Rows(0).Cells(2).Value
+                        RevisionDXF = DataGridView1.Rows(0).Cells(2).Value
                         MaterialnameDXF = DataGridView1.Rows(0).Cells(5).Value
-                        MaterialnameDXF_NoSpace = Replace(DataGridView1.Rows(0).Cells(4).Value, " ", "", 1)
-                        DimensionDXF = DataGridView1.Rows(0).Cells(3).Value & "x"
-                        ThicknessDXF = Replace(DataGridView1.Rows(0).Cells(6).Value, " ", "", 1)
+                        ThicknessDXF = Replace(DataGridView1.Rows(0).Cells(4).Value, " ", "", 1)
+                        QuantityDXF = DataGridView1.Rows(0).Cells(3).Value & "x"
+                        DimensionDXF = Replace(DataGridView1.Rows(0).Cells(6).Value, " ", "", 1)
 
-                        custom_name2 = FileName2(strActDocumentName2, PartNr, QuantityDXF, MaterialnameDXF, MaterialnameDXF_NoSpace, DimensionDXF, ThicknessDXF)
-                        If custom_name2.StartsWith("_") = True Then
-                            Dim s As Long = Len(custom_name2) - 1
-                            custom_name2 = Strings.Right(custom_name2, s)
+                        ExportFileName = FileName2(strActDocumentName, PartNr, RevisionDXF, MaterialnameDXF, ThicknessDXF, QuantityDXF, DimensionDXF)
+                        If ExportFileName.StartsWith("_") = True Then
+                            ExportFileName = Strings.Right(ExportFileName, Len(ExportFileName) - 1)
                         End If
 
-                        custom_name2 = strUnfoldDirectory1 & custom_name2 & strExtension
+                        ExportFileName = strUnfoldDirectory & ExportFileName & strExtension
 
                     ElseIf My.Settings.SetFileName = 0 Then
-                        custom_name2 = strUnfoldDirectory1 & strActDocumentName2 & strExtension
+                        ExportFileName = strUnfoldDirectory & strActDocumentName & strExtension
 
                     ElseIf My.Settings.SetFileName = 2 Then
                         Try
                             ' If the property is missing, the catch below shows a message and
                             ' nothing is exported.
-                            custom_name2 = strUnfoldDirectory1 & invCustomPropertySet.Item(My.Settings.DOSname).Value & strExtension
+                            ExportFileName = strUnfoldDirectory & invCustomPropertySet.Item(My.Settings.DOSname).Value & strExtension
                         Catch ex As Exception
                             MessageBox.Show("Custom property " + My.Settings.DOSname + " bestaat niet")
                             Exit Sub
@@ -529,18 +509,18 @@ Partial Public Class SheetMetal
 
                     If My.Settings.SetPolyline = True Then
                         If DataGridView1.Rows(0).Cells(11).Value = True Then
-                            TextToExtract2 = TextToExtract2 & "&MergeProfilesIntoPolyline=True"
+                            DataIOFormatAndOptions = DataIOFormatAndOptions & "&MergeProfilesIntoPolyline=True"
                         End If
                     End If
 
                     If DataGridView1.Rows(0).Cells(9).Value = True Then
-                        TextToExtract2 = TextToExtract2 & "&BendUpLayer=" & My.Settings.BendLayerName & "&BendDownLayer=" & My.Settings.BendLayerName & "&BendDownLayerColor=" & BendColor & "&BendUpLayerColor=" & BendColor & "&BendDownLayerLineType=37634" & "&BendUpLayerLineType=37634"
+                        DataIOFormatAndOptions = DataIOFormatAndOptions & "&BendUpLayer=" & My.Settings.BendLayerName & "&BendDownLayer=" & My.Settings.BendLayerName & "&BendDownLayerColor=" & BendColor & "&BendUpLayerColor=" & BendColor & "&BendDownLayerLineType=37634" & "&BendUpLayerLineType=37634"
                     End If
                     If DataGridView1.Rows(0).Cells(10).Value = True Then
-                        TextToExtract2 = TextToExtract2 & "&InvisibleLayers=IV_BEND;IV_BEND_DOWN;IV_TOOL_CENTER;IV_TOOL_CENTER_DOWN;IV_ARC_CENTERS;IV_TANGENT;IV_UNCONSUMED_SKETCHES" & "&FeatureProfilesUpLayer=" & My.Settings.BendLayerName & "&FeatureProfilesDownLayer=" & My.Settings.BendLayerName & "&FeatureProfilesUpLayerColor=" & BendColor & "&FeatureProfilesDownLayerColor=" & BendColor
+                        DataIOFormatAndOptions = DataIOFormatAndOptions & "&InvisibleLayers=IV_BEND;IV_BEND_DOWN;IV_TOOL_CENTER;IV_TOOL_CENTER_DOWN;IV_ARC_CENTERS;IV_TANGENT;IV_UNCONSUMED_SKETCHES" & "&FeatureProfilesUpLayer=" & My.Settings.BendLayerName & "&FeatureProfilesDownLayer=" & My.Settings.BendLayerName & "&FeatureProfilesUpLayerColor=" & BendColor & "&FeatureProfilesDownLayerColor=" & BendColor
 
                     Else
-                        TextToExtract2 = TextToExtract2 & "&InvisibleLayers=IV_TANGENT;IV_ARC_CENTERS;IV_BEND;IV_BEND_DOWN;IV_TOOL_CENTER;IV_TOOL_CENTER_DOWN;IV_FEATURE_PROFILES;IV_FEATURE_PROFILES_DOWN;IV_UNCONSUMED_SKETCHES"
+                        DataIOFormatAndOptions = DataIOFormatAndOptions & "&InvisibleLayers=IV_TANGENT;IV_ARC_CENTERS;IV_BEND;IV_BEND_DOWN;IV_TOOL_CENTER;IV_TOOL_CENTER_DOWN;IV_FEATURE_PROFILES;IV_FEATURE_PROFILES_DOWN;IV_UNCONSUMED_SKETCHES"
                     End If
 
                     lblProgressExport.Visible = True
@@ -563,18 +543,18 @@ Partial Public Class SheetMetal
                             oContext.Type = IOMechanismEnum.kFileBrowseIOMechanism
 
                             oDataMedium = InventorMatProp2.StandardAddInServer.IV.TransientObjects.CreateDataMedium
-                            oDataMedium.FileName = custom_name2
+                            oDataMedium.FileName = ExportFileName
 
-                            If System.IO.File.Exists(custom_name2) = True Then
+                            If System.IO.File.Exists(ExportFileName) = True Then
 
                                 Try
-                                    System.IO.File.Delete(custom_name2)
+                                    System.IO.File.Delete(ExportFileName)
                                     oTranAddIn.SaveCopyAs(oDoc, oContext, oOptions, oDataMedium)
 
                                 Catch exe As Exception
                                     ' A failure replaces NotCopiedFiles instead of appending to
                                     ' it, since only one file is written here.
-                                    NotCopiedFiles = strActDocumentName2 & strExtension & " not copied (overwrite not possible)"
+                                    NotCopiedFiles = strActDocumentName & strExtension & " not copied (overwrite not possible)"
 
                                 End Try
 
@@ -587,18 +567,18 @@ Partial Public Class SheetMetal
                         End If
 
                     Else
-                        If System.IO.File.Exists(custom_name2) = True Then
+                        If System.IO.File.Exists(ExportFileName) = True Then
 
                             Try
-                                System.IO.File.Delete(custom_name2)
-                                oDataIO.WriteDataToFile(TextToExtract2, custom_name2)
+                                System.IO.File.Delete(ExportFileName)
+                                oDataIO.WriteDataToFile(DataIOFormatAndOptions, ExportFileName)
 
                             Catch exe As Exception
-                                NotCopiedFiles = strActDocumentName2 & strExtension & " not copied (overwrite not possible)"
+                                NotCopiedFiles = strActDocumentName & strExtension & " not copied (overwrite not possible)"
                             End Try
 
                         Else
-                            oDataIO.WriteDataToFile(TextToExtract2, custom_name2)
+                            oDataIO.WriteDataToFile(DataIOFormatAndOptions, ExportFileName)
                         End If
 
 
