@@ -74,47 +74,39 @@ Partial Public Class SheetMetal
     ''' <summary>
     ''' Fills DataGridView1 with one row per sheet metal document. For an assembly it reads the
     ''' documents in two passes over refDocs. The first pass adds the text rows. The second pass
-    ''' fills the icon and checkbox cells by row index z. Both passes must visit the same documents
+    ''' fills the icon and checkbox cells by RowIndex. Both passes must visit the same documents
     ''' in the same order with the same filters, or cells land on the wrong row.
     ''' </summary>
     Sub SheetMetalRead()
         ' Number of rows added in the first pass. It sets the progress bar range and decides
         ' whether to go on.
-        Dim y As Long
+        Dim RowCount As Long
         ' Row index used in the second pass. It advances only for documents that received a row.
-        Dim z As Long
-        Dim Counter As Long
-        Dim Multi As Integer
-        Dim Value As String
+        Dim RowIndex As Long
+        Dim LibraryCount As Long
+        Dim Decimals As Integer
+        Dim ThicknessText As String
         Dim SMDef As SheetMetalComponentDefinition = Nothing
-        Dim smStyle As SheetMetalStyle = Nothing
 
         ' An unsaved document has no file name. The grid is then left untouched.
         If oDoc.FullDocumentName = "" Then
             Exit Sub
         End If
 
-        Dim DXFIcon As Icon
-        Dim DWGIcon As Icon
-        Dim STEPIcon As Icon
-
         ' zelfde icoon tonen als bij load_app
         If rbnExportOptionsDXF.Checked = True Then
-            DXFIcon = My.Resources.DXF
-            picSheetMetal.Image = DXFIcon.ToBitmap()
+            picSheetMetal.Image = My.Resources.DXF.ToBitmap()
         ElseIf rbnExportOptionsDWG.Checked = True Then
-            DWGIcon = My.Resources.DWG
-            picSheetMetal.Image = DWGIcon.ToBitmap()
+            picSheetMetal.Image = My.Resources.DWG.ToBitmap()
         Else
-            STEPIcon = My.Resources._STEP
-            picSheetMetal.Image = STEPIcon.ToBitmap()
+            picSheetMetal.Image = My.Resources._STEP.ToBitmap()
         End If
 
-        Dim docfolders(0 To 0) As String
-        Dim docnames(0 To 0) As String
+        Dim LibraryPaths(0 To 0) As String
+        Dim LibraryNames(0 To 0) As String
 
         'read registered Markering Projektlocation
-        InventorMatProp2.StandardAddInServer.IV.FileLocations.Libraries(Counter, docnames, docfolders)
+        InventorMatProp2.StandardAddInServer.IV.FileLocations.Libraries(LibraryCount, LibraryNames, LibraryPaths)
 
         ' Every other document type takes the else branch, including parts that are not sheet
         ' metal. Those get the six header columns and no rows.
@@ -157,20 +149,18 @@ Partial Public Class SheetMetal
                     'Sheetmetal
                     'iProperties
                     opropset_summary = oRefDoc.PropertySets.Item("{F29F85E0-4FF9-1068-AB91-08002B27B3D9}")
-                    Dim Value4 As String
-                    Value4 = opropset_summary.Item("Revision Number").Value
+                    Dim Revision As String
+                    Revision = opropset_summary.Item("Revision Number").Value
 
                     Dim strDocName As String
                     strDocName = oRefDoc.FullFileName
 
-                    SMDef = CType(CType(oRefDoc, Inventor.PartDocument).ComponentDefinition, Inventor.SheetMetalComponentDefinition)
+                    SMDef = CType(oRefDoc, Inventor.PartDocument).ComponentDefinition
                     If Not (SMDef Is Nothing) Then
 
                         Dim SMflat As FlatPattern
                         SMflat = SMDef.FlatPattern
 
-                        Dim Units2 As Inventor.UnitsOfMeasure
-                        Units2 = oRefDoc.UnitsOfMeasure
 
                         Units = SMDef.Thickness.Units
 
@@ -179,25 +169,25 @@ Partial Public Class SheetMetal
                             ' shows as 125 mm at one decimal, or 12.5 × 0.3937 = 4.92 in at
                             ' two decimals.
                             Factor = 10
-                            Multi = 1
+                            Decimals = 1
                         ElseIf oRefDoc.UnitsOfMeasure.LengthUnits = Inventor.UnitsTypeEnum.kInchLengthUnits Then
                             Factor = 0.39370078740157477
-                            Multi = 2
+                            Decimals = 2
                         Else
                             ' Any other length unit: the host converts from its centimetres.
                             Factor = oRefDoc.UnitsOfMeasure.ConvertUnits(1, Inventor.UnitsTypeEnum.kCentimeterLengthUnits, oRefDoc.UnitsOfMeasure.LengthUnits)
-                            Multi = 3
+                            Decimals = 3
                         End If
                         ' Thickness is converted but not rounded. For example, 0.3175 cm ×
                         ' 0.3937 gives 0.125 in. A part without flat pattern shows it too.
-                        Value = CStr(SMDef.Thickness.Value * Factor) + " " + Units
+                        ThicknessText = CStr(SMDef.Thickness.Value * Factor) + " " + Units
 
                         'flat
-                        Dim Length2 As String
+                        Dim Dimensions As String
                         If (SMflat Is Nothing) Then
-                            Length2 = "N/A"
+                            Dimensions = "N/A"
                         Else
-                            Length2 = CStr(Math.Round(SMDef.FlatPattern.Length * Factor, Multi)) + " x " + CStr(Math.Round(SMDef.FlatPattern.Width * Factor, Multi)) + " " + Units
+                            Dimensions = CStr(Math.Round(SMDef.FlatPattern.Length * Factor, Decimals)) + " x " + CStr(Math.Round(SMDef.FlatPattern.Width * Factor, Decimals)) + " " + Units
                         End If
 
                         Dim SMOccurencies As ComponentOccurrencesEnumerator
@@ -206,12 +196,12 @@ Partial Public Class SheetMetal
                         Dim SMFileName As String
                         SMFileName = System.IO.Path.GetFileNameWithoutExtension(strDocName)
 
-                        Dim rowArray4 As String() = {SMFileName, Value4, CStr(SMOccurencies.Count), Value, SMDef.Material.Name, Length2}
+                        Dim rowArray As String() = {SMFileName, Revision, CStr(SMOccurencies.Count), ThicknessText, SMDef.Material.Name, Dimensions}
                         ' Documents referenced without any occurrence get no row. The second pass
-                        ' skips the same documents so that z stays aligned.
+                        ' skips the same documents so that RowIndex stays aligned.
                         If SMOccurencies.Count > 0 Then
-                            DataGridView1.Rows.Add(rowArray4)
-                            y = y + 1
+                            DataGridView1.Rows.Add(rowArray)
+                            RowCount = RowCount + 1
                         End If
 
                     End If
@@ -222,11 +212,11 @@ Partial Public Class SheetMetal
 
             ' With no rows the method ends before the extra columns are added. This also keeps the
             ' CurrentCell = Item(0, 0) assignment below from running on an empty grid.
-            If y > 0 Then
-                TSFileStatusExport.Text = CStr(y) & " Files"
+            If RowCount > 0 Then
+                TSFileStatusExport.Text = CStr(RowCount) & " Files"
                 TSProgressBar1.Minimum = 0
                 ' One progress step per listed file.
-                TSProgressBar1.Maximum = y
+                TSProgressBar1.Maximum = RowCount
                 TSProgressBar1.Step = 1
             Else
                 Exit Sub
@@ -245,10 +235,10 @@ Partial Public Class SheetMetal
                 .Resizable = DataGridViewTriState.[False]
             End With
             'flat
-            Dim CheckBoxColumnFlat As New DataGridViewImageColumn()
-            With CheckBoxColumnFlat
+            Dim ImageColumnFlat As New DataGridViewImageColumn()
+            With ImageColumnFlat
                 ' Index 7 counts the Export column inserted above.
-                DataGridView1.Columns.Insert(7, CheckBoxColumnFlat)
+                DataGridView1.Columns.Insert(7, ImageColumnFlat)
                 .HeaderText = "Flat"
                 .Name = "Flat"
                 .DisplayIndex = 7
@@ -256,9 +246,9 @@ Partial Public Class SheetMetal
                 .Resizable = DataGridViewTriState.[False]
             End With
             'dwg/dxf
-            Dim CheckBoxColumnDwg As New DataGridViewImageColumn()
-            With CheckBoxColumnDwg
-                DataGridView1.Columns.Insert(8, CheckBoxColumnDwg)
+            Dim ImageColumnDwg As New DataGridViewImageColumn()
+            With ImageColumnDwg
+                DataGridView1.Columns.Insert(8, ImageColumnDwg)
                 .HeaderText = "dwg"
                 .Name = "dwg"
                 .DisplayIndex = 8
@@ -312,36 +302,36 @@ Partial Public Class SheetMetal
                     invCustomPropertySet = oRefDoc1.PropertySets.Item("{D5CDD505-2E9C-101B-9397-08002B2CF9AE}")
 
                     Dim strDocName As String
-                    Dim dxftarget As String
+                    Dim idwtarget As String
                     strDocName = oRefDoc1.FullFileName
 
-                    ' dxftarget is the path of an .idw next to the part with the same base name,
+                    ' idwtarget is the path of an .idw next to the part with the same base name,
                     ' and dwgtarget the same with .dwg. A drawing stored elsewhere or under
                     ' another name is not detected.
-                    dxftarget = System.IO.Path.GetDirectoryName(strDocName) + "\" + System.IO.Path.GetFileNameWithoutExtension(strDocName) + ".idw"
+                    idwtarget = System.IO.Path.GetDirectoryName(strDocName) + "\" + System.IO.Path.GetFileNameWithoutExtension(strDocName) + ".idw"
                     Dim dwgtarget As String
                     dwgtarget = System.IO.Path.GetDirectoryName(strDocName) + "\" + System.IO.Path.GetFileNameWithoutExtension(strDocName) + ".dwg"
 
-                    SMDef = CType(CType(oRefDoc1, Inventor.PartDocument).ComponentDefinition, Inventor.SheetMetalComponentDefinition)
+                    SMDef = CType(oRefDoc1, Inventor.PartDocument).ComponentDefinition
 
                     If Not (SMDef Is Nothing) Then
 
                         'occurences
                         Dim SMOccurencies As ComponentOccurrencesEnumerator
                         SMOccurencies = assDoc.ComponentDefinition.Occurrences.AllReferencedOccurrences(oRefDoc1)
-                        ' Same filter as the first pass, so z keeps matching the row order.
+                        ' Same filter as the first pass, so RowIndex keeps matching the row order.
                         If SMOccurencies.Count = 0 Then
                         Else
 
                             'voor check option comfirmed by document
-                            Dim Check As Boolean
-                            Check = False
-                            If Counter > 0 Then
-                                For i As Long = 0 To Counter - 1
+                            Dim InLibrary As Boolean
+                            InLibrary = False
+                            If LibraryCount > 0 Then
+                                For i As Long = 0 To LibraryCount - 1
                                     ' Substring match: a library folder appearing anywhere in the
                                     ' part's path counts as a hit.
-                                    If strDocName.Contains(docfolders(i)) Then
-                                        Check = True
+                                    If strDocName.Contains(LibraryPaths(i)) Then
+                                        InLibrary = True
                                     End If
                                 Next i
                             End If
@@ -356,33 +346,33 @@ Partial Public Class SheetMetal
 
                             'flat/unfolded
                             If SMDef.HasFlatPattern Then
-                                DataGridView1.Rows(CInt(z)).Cells(7).Value = SMIcon.ToBitmap
-                                DataGridView1.Rows(CInt(z)).Cells(1).Value = True
+                                DataGridView1.Rows(RowIndex).Cells(7).Value = SMIcon.ToBitmap
+                                DataGridView1.Rows(RowIndex).Cells(1).Value = True
                             Else
-                                DataGridView1.Rows(CInt(z)).Cells(1).Value = False
-                                DataGridView1.Rows(CInt(z)).Cells(7).Value = SMIconDisabled.ToBitmap
+                                DataGridView1.Rows(RowIndex).Cells(1).Value = False
+                                DataGridView1.Rows(RowIndex).Cells(7).Value = SMIconDisabled.ToBitmap
                             End If
 
                             ' Parts found in a library folder are unticked and greyed.
-                            If Check = True Then
-                                DataGridView1.Rows(CInt(z)).Cells(1).Value = False
-                                DataGridView1.Rows(CInt(z)).DefaultCellStyle.ForeColor = System.Drawing.Color.Gray
+                            If InLibrary = True Then
+                                DataGridView1.Rows(RowIndex).Cells(1).Value = False
+                                DataGridView1.Rows(RowIndex).DefaultCellStyle.ForeColor = System.Drawing.Color.Gray
                             End If
 
                             'dwg/dxf bitmaps selecteren
                             Dim SMDWGIcon As Icon
                             SMDWGIcon = My.Resources.InventorDwg
 
-                            Dim SMDXFBmp As Bitmap
-                            SMDXFBmp = My.Resources.InventorIDW
+                            Dim SMIDWBmp As Bitmap
+                            SMIDWBmp = My.Resources.InventorIDW
 
                             'idw/dwg
-                            If System.IO.File.Exists(dxftarget) = True Then
-                                DataGridView1.Rows(CInt(z)).Cells(8).Value = SMDXFBmp
+                            If System.IO.File.Exists(idwtarget) = True Then
+                                DataGridView1.Rows(RowIndex).Cells(8).Value = SMIDWBmp
                             ElseIf System.IO.File.Exists(dwgtarget) = True Then
-                                DataGridView1.Rows(CInt(z)).Cells(8).Value = SMDWGIcon.ToBitmap
+                                DataGridView1.Rows(RowIndex).Cells(8).Value = SMDWGIcon.ToBitmap
                             Else
-                                DataGridView1.Rows(CInt(z)).Cells(8).Value = SMIconDisabled.ToBitmap
+                                DataGridView1.Rows(RowIndex).Cells(8).Value = SMIconDisabled.ToBitmap
                             End If
 
                             'properties uitlezen
@@ -390,47 +380,47 @@ Partial Public Class SheetMetal
                             Try
                                 ' A True property ticks the cell. False, a missing property, or a
                                 ' value that is not Boolean leaves the cell unset.
-                                Dim strEnableDXF As Boolean
-                                strEnableDXF = invCustomPropertySet.Item("Bendlines").Value
-                                If strEnableDXF = True Then
-                                    DataGridView1.Rows(CInt(z)).Cells(9).Value = True
+                                Dim bolBendlines As Boolean
+                                bolBendlines = invCustomPropertySet.Item("Bendlines").Value
+                                If bolBendlines = True Then
+                                    DataGridView1.Rows(RowIndex).Cells(9).Value = True
                                 End If
                             Catch ex As Exception
                             End Try
 
                             'featurelines
                             Try
-                                Dim strEnableDXFFeat As Boolean
-                                strEnableDXFFeat = invCustomPropertySet.Item("Featurelines").Value
-                                If strEnableDXFFeat = True Then
-                                    DataGridView1.Rows(CInt(z)).Cells(10).Value = True
+                                Dim bolFeaturelines As Boolean
+                                bolFeaturelines = invCustomPropertySet.Item("Featurelines").Value
+                                If bolFeaturelines = True Then
+                                    DataGridView1.Rows(RowIndex).Cells(10).Value = True
                                 End If
                             Catch ex As Exception
                             End Try
 
                             'Polylines
                             Try
-                                Dim strEnableDXFPoly As Boolean
-                                strEnableDXFPoly = invCustomPropertySet.Item("Polylines").Value
-                                If strEnableDXFPoly = True Then
-                                    DataGridView1.Rows(CInt(z)).Cells(11).Value = True
+                                Dim bolPolylines As Boolean
+                                bolPolylines = invCustomPropertySet.Item("Polylines").Value
+                                If bolPolylines = True Then
+                                    DataGridView1.Rows(RowIndex).Cells(11).Value = True
                                 End If
                             Catch ex As Exception
                             End Try
 
                             'Export Check
                             Try
-                                Dim strExceptFromExport As Boolean
-                                strExceptFromExport = invCustomPropertySet.Item("ExceptFromExport").Value
+                                Dim bolExceptFromExport As Boolean
+                                bolExceptFromExport = invCustomPropertySet.Item("ExceptFromExport").Value
                                 ' A part is ticked for export only if it has a flat pattern, is
                                 ' not in a library folder, and does not have ExceptFromExport set
                                 ' to True.
-                                If strExceptFromExport = True Then
-                                    DataGridView1.Rows(CInt(z)).Cells(1).Value = False
+                                If bolExceptFromExport = True Then
+                                    DataGridView1.Rows(RowIndex).Cells(1).Value = False
                                 End If
                             Catch ex As Exception
                             End Try
-                            z = z + 1
+                            RowIndex = RowIndex + 1
                         End If
                     End If
 
@@ -465,53 +455,51 @@ Partial Public Class SheetMetal
                 invCustomPropertySet = oDoc.PropertySets.Item("{D5CDD505-2E9C-101B-9397-08002B2CF9AE}")
                 'iProperties
                 opropset_summary = oDoc.PropertySets.Item("{F29F85E0-4FF9-1068-AB91-08002B27B3D9}")
-                Dim Value4 As String
-                Value4 = opropset_summary.Item("Revision Number").Value
+                Dim Revision As String
+                Revision = opropset_summary.Item("Revision Number").Value
 
                 Dim strDocName As String
-                Dim dxftarget As String
+                Dim idwtarget As String
                 Dim dwgtarget As String
 
                 strDocName = oDoc.FullFileName
 
-                dxftarget = System.IO.Path.GetDirectoryName(strDocName) + "\" + System.IO.Path.GetFileNameWithoutExtension(strDocName) + ".idw"
+                idwtarget = System.IO.Path.GetDirectoryName(strDocName) + "\" + System.IO.Path.GetFileNameWithoutExtension(strDocName) + ".idw"
                 dwgtarget = System.IO.Path.GetDirectoryName(strDocName) + "\" + System.IO.Path.GetFileNameWithoutExtension(strDocName) + ".dwg"
 
-                SMDef = CType(CType(oDoc, Inventor.PartDocument).ComponentDefinition, Inventor.SheetMetalComponentDefinition)
+                SMDef = CType(oDoc, Inventor.PartDocument).ComponentDefinition
                 If Not (SMDef Is Nothing) Then
 
                     Dim SMflat As FlatPattern
                     SMflat = SMDef.FlatPattern
-                    Dim Units2 As Inventor.UnitsOfMeasure
-                    Units2 = oDoc.UnitsOfMeasure
 
                     Units = SMDef.Thickness.Units
 
                     If oDoc.UnitsOfMeasure.LengthUnits = Inventor.UnitsTypeEnum.kMillimeterLengthUnits Then
                         Factor = 10
-                        Multi = 1
+                        Decimals = 1
                     ElseIf oDoc.UnitsOfMeasure.LengthUnits = Inventor.UnitsTypeEnum.kInchLengthUnits Then
                         Factor = 0.39370078740157477
-                        Multi = 2
+                        Decimals = 2
                     Else
                         Factor = oDoc.UnitsOfMeasure.ConvertUnits(1, Inventor.UnitsTypeEnum.kCentimeterLengthUnits, oDoc.UnitsOfMeasure.LengthUnits)
-                        Multi = 3
+                        Decimals = 3
                     End If
                     ' The thickness is shown with or without a flat pattern.
-                    Value = CStr(SMDef.Thickness.Value * Factor) + " " + Units
+                    ThicknessText = CStr(SMDef.Thickness.Value * Factor) + " " + Units
 
                     'flat
-                    Dim Length2 As String
+                    Dim Dimensions As String
                     If (SMflat Is Nothing) Then
-                        Length2 = "N/A"
+                        Dimensions = "N/A"
                     Else
-                        Length2 = CStr(Math.Round(SMflat.Length * Factor, Multi)) + " x " + CStr(Math.Round(SMflat.Width * Factor, Multi)) + " " + Units
+                        Dimensions = CStr(Math.Round(SMflat.Length * Factor, Decimals)) + " x " + CStr(Math.Round(SMflat.Width * Factor, Decimals)) + " " + Units
                     End If
 
                     Dim SMFileName As String
                     SMFileName = System.IO.Path.GetFileNameWithoutExtension(strDocName)
-                    Dim rowArray3 As String() = {SMFileName, Value4, "1", Value, SMDef.Material.Name, Length2}
-                    DataGridView1.Rows.Add(rowArray3)
+                    Dim rowArray As String() = {SMFileName, Revision, "1", ThicknessText, SMDef.Material.Name, Dimensions}
+                    DataGridView1.Rows.Add(rowArray)
 
                 End If
 
@@ -535,9 +523,9 @@ Partial Public Class SheetMetal
                 DataGridView1.Rows(0).Cells(1).Value = True
 
                 'flat
-                Dim CheckBoxColumnFlat As New DataGridViewImageColumn()
-                With CheckBoxColumnFlat
-                    DataGridView1.Columns.Insert(7, CheckBoxColumnFlat)
+                Dim ImageColumnFlat As New DataGridViewImageColumn()
+                With ImageColumnFlat
+                    DataGridView1.Columns.Insert(7, ImageColumnFlat)
                     .HeaderText = "Flat"
                     .Name = "Flat"
                     .DisplayIndex = 7
@@ -545,9 +533,9 @@ Partial Public Class SheetMetal
                     .Resizable = DataGridViewTriState.[False]
                 End With
                 'dwg/dxf
-                Dim CheckBoxColumnDwg As New DataGridViewImageColumn()
-                With CheckBoxColumnDwg
-                    DataGridView1.Columns.Insert(8, CheckBoxColumnDwg)
+                Dim ImageColumnDwg As New DataGridViewImageColumn()
+                With ImageColumnDwg
+                    DataGridView1.Columns.Insert(8, ImageColumnDwg)
                     .HeaderText = "dwg"
                     .Name = "dwg"
                     .DisplayIndex = 8
@@ -597,8 +585,8 @@ Partial Public Class SheetMetal
                 Dim SMDWGIcon As Icon
                 SMDWGIcon = My.Resources.InventorDwg
 
-                Dim SMDXFBmp As Bitmap
-                SMDXFBmp = My.Resources.InventorIDW
+                Dim SMIDWBmp As Bitmap
+                SMIDWBmp = My.Resources.InventorIDW
 
 
                 ' The flat pattern state is read from FlatPattern being Nothing, not from
@@ -614,8 +602,8 @@ Partial Public Class SheetMetal
                 End If
 
                 'idw/dwg
-                If System.IO.File.Exists(dxftarget) = True Then
-                    DataGridView1.Rows(0).Cells(8).Value = SMDXFBmp
+                If System.IO.File.Exists(idwtarget) = True Then
+                    DataGridView1.Rows(0).Cells(8).Value = SMIDWBmp
                 ElseIf System.IO.File.Exists(dwgtarget) = True Then
                     DataGridView1.Rows(0).Cells(8).Value = SMDWGIcon.ToBitmap
                 Else
@@ -626,28 +614,28 @@ Partial Public Class SheetMetal
                 'properties uitlezen
                 'bendlines
                 Try
-                    Dim strEnableDXF As Boolean
+                    Dim bolBendlines As Boolean
                     ' Same rule as the assembly rows: only a True property ticks the cell.
-                    strEnableDXF = invCustomPropertySet.Item("Bendlines").Value
-                    If strEnableDXF = True Then
+                    bolBendlines = invCustomPropertySet.Item("Bendlines").Value
+                    If bolBendlines = True Then
                         DataGridView1.Rows(0).Cells(9).Value = True
                     End If
                 Catch ex As Exception
                 End Try
                 'featurelines
                 Try
-                    Dim strEnableDXFFeat As Boolean
-                    strEnableDXFFeat = invCustomPropertySet.Item("Featurelines").Value
-                    If strEnableDXFFeat = True Then
+                    Dim bolFeaturelines As Boolean
+                    bolFeaturelines = invCustomPropertySet.Item("Featurelines").Value
+                    If bolFeaturelines = True Then
                         DataGridView1.Rows(0).Cells(10).Value = True
                     End If
                 Catch ex As Exception
                 End Try
                 'Polylines
                 Try
-                    Dim strEnableDXFPoly As Boolean
-                    strEnableDXFPoly = invCustomPropertySet.Item("Polylines").Value
-                    If strEnableDXFPoly = True Then
+                    Dim bolPolylines As Boolean
+                    bolPolylines = invCustomPropertySet.Item("Polylines").Value
+                    If bolPolylines = True Then
                         DataGridView1.Rows(0).Cells(11).Value = True
                     End If
                 Catch ex As Exception
