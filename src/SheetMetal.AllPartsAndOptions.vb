@@ -16,20 +16,20 @@ Partial Public Class SheetMetal
         If oDoc.FullDocumentName = "" Then 'No Name? no document open
 
         Else
-            Dim geenLibs(0) As String
-            Dim wellibs(0) As String
+            Dim LibraryPaths(0) As String
+            Dim LibraryNames(0) As String
             ' Read libraries
             Dim FL As Inventor.FileLocations = StandardAddInServer.IV.FileLocations
-            ' i still holds its default 0 here, so the call is made with index 0; wellibs receives
-            ' the library paths used to leave library parts out.
-            FL.Libraries(i, wellibs, geenLibs)
+            ' i receives the number of library folders, and LibraryNames their names, which are
+            ' used to leave library parts out.
+            FL.Libraries(i, LibraryNames, LibraryPaths)
 
             ' The per-part export options group is hidden for assemblies and the grid takes its
             ' space.
             If StandardAddInServer.IV.ActiveEditDocument.DocumentType = DocumentTypeEnum.kAssemblyDocumentObject Then
                 DataGridView1.Height = 242
                 grpExportProperties.Visible = False
-                Dim AD As Inventor.AssemblyDocument = CType(StandardAddInServer.IV.ActiveDocument, Inventor.AssemblyDocument)
+                Dim AD As Inventor.AssemblyDocument = StandardAddInServer.IV.ActiveDocument
                 Dim oDocs As Inventor.DocumentsEnumerator = AD.AllReferencedDocuments
 
 
@@ -65,14 +65,14 @@ Partial Public Class SheetMetal
                     ' Use AllReferencedOccurrences method to get a list of occurrences of
                     ' the part file.
                     Dim referencedOccurrences As ComponentOccurrencesEnumerator = AD.ComponentDefinition.Occurrences.AllReferencedOccurrences(Document)
-                    Dim MyStockcontrolEx As Boolean = False
+                    Dim InLibrary As Boolean = False
                     ' A part is a library part when its full path contains any library path as a
                     ' substring; such parts get no row.
-                    If wellibs.Length > 0 Then
-                        MyStockcontrolEx = False
-                        For i = 0 To wellibs.Length - 1
-                            If partfilename.Contains(wellibs(i)) Then
-                                MyStockcontrolEx = True
+                    If LibraryNames.Length > 0 Then
+                        InLibrary = False
+                        For i = 0 To LibraryNames.Length - 1
+                            If partfilename.Contains(LibraryNames(i)) Then
+                                InLibrary = True
                             End If
                         Next
                     End If
@@ -81,7 +81,7 @@ Partial Public Class SheetMetal
                     If referencedOccurrences.Count > 0 Then
                         Dim FileTextNew As String = IO.Path.GetFileNameWithoutExtension(partfilename)
                         Dim Partdata() As String = {FileTextNew, Description, Revision, CStr(referencedOccurrences.Count), Material}
-                        If MyStockcontrolEx = True Then
+                        If InLibrary = True Then
                             'do nothing
                         Else
                             DataGridView1.Rows.Add(Partdata)
@@ -133,16 +133,16 @@ Partial Public Class SheetMetal
                     ' Use AllReferencedOccurrences method to get a list of occurrences of
                     ' the part file.
                     Dim referencedOccurrences As ComponentOccurrencesEnumerator = AD.ComponentDefinition.Occurrences.AllReferencedOccurrences(Document)
-                    Dim MyStockcontrolEx As Boolean = False
-                    If wellibs.Length > 0 Then
-                        MyStockcontrolEx = False
-                        For j = 0 To wellibs.Length - 1
-                            If partfilename.Contains(wellibs(j)) Then
-                                MyStockcontrolEx = True
+                    Dim InLibrary As Boolean = False
+                    If LibraryNames.Length > 0 Then
+                        InLibrary = False
+                        For j = 0 To LibraryNames.Length - 1
+                            If partfilename.Contains(LibraryNames(j)) Then
+                                InLibrary = True
                             End If
                         Next
                     End If
-                    If MyStockcontrolEx = True Then
+                    If InLibrary = True Then
                         'do nothing
                     Else
 
@@ -192,7 +192,7 @@ Partial Public Class SheetMetal
     Public Sub AllPartsWrite()
 
         If StandardAddInServer.IV.ActiveEditDocument.DocumentType = DocumentTypeEnum.kAssemblyDocumentObject Then
-            Dim AD As Inventor.AssemblyDocument = CType(StandardAddInServer.IV.ActiveDocument, Inventor.AssemblyDocument)
+            Dim AD As Inventor.AssemblyDocument = StandardAddInServer.IV.ActiveDocument
             Dim oDocs As Inventor.DocumentsEnumerator = AD.AllReferencedDocuments
 
             Dim Document As Inventor.Document
@@ -351,29 +351,24 @@ Partial Public Class SheetMetal
     End Sub
 
     Private Sub rbnExportOptionsDWG_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbnExportOptionsDWG.CheckedChanged
-        Dim ImgDwgIcon As System.Drawing.Icon = My.Resources.DWG
-        picSheetMetal.Image = ImgDwgIcon.ToBitmap()
+        picSheetMetal.Image = My.Resources.DWG.ToBitmap()
         grpFilename.Enabled = True
     End Sub
     Private Sub rbnExportOptionsDXF_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbnExportOptionsDXF.CheckedChanged
-        Dim ImgDwgIcon As System.Drawing.Icon = My.Resources.DXF
-        picSheetMetal.Image = ImgDwgIcon.ToBitmap()
+        picSheetMetal.Image = My.Resources.DXF.ToBitmap()
         grpFilename.Enabled = True
     End Sub
     Private Sub rbnExportOptionsSTEP_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbnExportOptionsSTEP.CheckedChanged
-        Dim ImgDwgIcon As System.Drawing.Icon = My.Resources._STEP
-        picSheetMetal.Image = ImgDwgIcon.ToBitmap()
+        picSheetMetal.Image = My.Resources._STEP.ToBitmap()
         grpFilename.Enabled = True
     End Sub
     Private Sub rbnExportOptionsPDF_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbnExportOptionsPDF.CheckedChanged
-        Dim ImgDwgIcon As System.Drawing.Icon = My.Resources.PDF
-        picSheetMetal.Image = ImgDwgIcon.ToBitmap
+        picSheetMetal.Image = My.Resources.PDF.ToBitmap
         ' PDF and DWF names are not set from grpFilename, so the group is disabled for them.
         grpFilename.Enabled = False
     End Sub
     Private Sub rbnExportOptionsDWF_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Dim ImgDwgIcon As System.Drawing.Icon = My.Resources.DWF
-        picSheetMetal.Image = ImgDwgIcon.ToBitmap
+        picSheetMetal.Image = My.Resources.DWF.ToBitmap
         grpFilename.Enabled = False
     End Sub
     ''' <summary>
