@@ -178,7 +178,7 @@ Partial Public Class SheetMetal
 
 
                                     ' SetFileName chooses the name. 0 uses the document name, 1
-                                    ' builds it with FileName2 from grid values, and 2 reads the
+                                    ' builds it with ExtendedFileName from grid values, and 2 reads the
                                     ' custom property named by DOSname.
                                     If My.Settings.SetFileName = 1 Then
 
@@ -196,7 +196,7 @@ Partial Public Class SheetMetal
                                         QuantityDXF = DataGridView1.Rows(j).Cells(3).Value & "x"
                                         DimensionDXF = Replace(DataGridView1.Rows(j).Cells(6).Value, " ", "", 1)
 
-                                        ExportFileName = FileName2(strActDocumentName, PartNr, RevisionDXF, MaterialnameDXF, ThicknessDXF, QuantityDXF, DimensionDXF)
+                                        ExportFileName = ExtendedFileName(strActDocumentName, PartNr, RevisionDXF, MaterialnameDXF, ThicknessDXF, QuantityDXF, DimensionDXF)
                                         ' One leading underscore is dropped. For example,
                                         ' "_P100_2" becomes "P100_2".
                                         If ExportFileName.StartsWith("_") = True Then
@@ -485,7 +485,7 @@ Partial Public Class SheetMetal
                         QuantityDXF = DataGridView1.Rows(0).Cells(3).Value & "x"
                         DimensionDXF = Replace(DataGridView1.Rows(0).Cells(6).Value, " ", "", 1)
 
-                        ExportFileName = FileName2(strActDocumentName, PartNr, RevisionDXF, MaterialnameDXF, ThicknessDXF, QuantityDXF, DimensionDXF)
+                        ExportFileName = ExtendedFileName(strActDocumentName, PartNr, RevisionDXF, MaterialnameDXF, ThicknessDXF, QuantityDXF, DimensionDXF)
                         If ExportFileName.StartsWith("_") = True Then
                             ExportFileName = Strings.Right(ExportFileName, Len(ExportFileName) - 1)
                         End If

@@ -8,11 +8,11 @@ Partial Public Class SheetMetal
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Writes one PDF per drawing into the folder given by FileName, which is used as a plain
-    ''' prefix and so needs its trailing separator. For example, FileName "C:\Out\" and part
+    ''' Writes one PDF per drawing into the folder given by Folder, which is used as a plain
+    ''' prefix and so needs its trailing separator. For example, Folder "C:\Out\" and part
     ''' "C:\Parts\Bracket.ipt" give "C:\Out\Bracket.pdf".
     ''' </summary>
-    Sub GeneratePDF(ByVal FileName)
+    Sub GeneratePDF(ByVal Folder)
 
         Dim FileCount As Long
 
@@ -20,9 +20,9 @@ Partial Public Class SheetMetal
         Dim oDataMedium As DataMedium
         Dim oNameVlMap As NameValueMap
 
-        Dim oPDFOptions As Inventor.TranslatorAddIn
+        Dim oPDFTranslator As Inventor.TranslatorAddIn
         ' Every SaveCopyAs call in this method goes through the add-in looked up here.
-        oPDFOptions = InventorMatProp2.StandardAddInServer.IV.ApplicationAddIns.ItemById("{0AC6FD96-2F4D-42CE-8BE0-8AEA580399E4}")
+        oPDFTranslator = InventorMatProp2.StandardAddInServer.IV.ApplicationAddIns.ItemById("{0AC6FD96-2F4D-42CE-8BE0-8AEA580399E4}")
 
         If InventorMatProp2.StandardAddInServer.IV.ActiveEditDocument.DocumentType = DocumentTypeEnum.kAssemblyDocumentObject Then
 
@@ -33,26 +33,26 @@ Partial Public Class SheetMetal
             oRefDocs = oAsmDoc.AllReferencedDocuments
 
             For Each oRefDoc In oRefDocs
-                Dim StrDwgName As String = oRefDoc.FullFileName
+                Dim StrDocName As String = oRefDoc.FullFileName
 
                 ' The drawing must sit beside the referenced file with the same base name. The
                 ' .idw is tried first and the .dwg only when no .idw exists.
-                Dim sIDW As String = System.IO.Path.GetDirectoryName(StrDwgName) & "\" & System.IO.Path.GetFileNameWithoutExtension(StrDwgName) & ".idw"
-                Dim sDWG As String = System.IO.Path.GetDirectoryName(StrDwgName) & "\" & System.IO.Path.GetFileNameWithoutExtension(StrDwgName) & ".dwg"
+                Dim sIDW As String = System.IO.Path.GetDirectoryName(StrDocName) & "\" & System.IO.Path.GetFileNameWithoutExtension(StrDocName) & ".idw"
+                Dim sDWG As String = System.IO.Path.GetDirectoryName(StrDocName) & "\" & System.IO.Path.GetFileNameWithoutExtension(StrDocName) & ".dwg"
 
                 ' Rows are matched by base name only. Two referenced documents with the same base
                 ' name in different folders both match one row and both write to the same PDF
                 ' path.
                 For RowViewASM As Integer = 0 To DataGridView1.RowCount - 1
 
-                    If DataGridView1.Rows(RowViewASM).Cells(0).Value = System.IO.Path.GetFileNameWithoutExtension(StrDwgName) Then
+                    If DataGridView1.Rows(RowViewASM).Cells(0).Value = System.IO.Path.GetFileNameWithoutExtension(StrDocName) Then
 
                         If DataGridView1.Rows(RowViewASM).Cells(1).Value = True Then
 
                             If System.IO.File.Exists(sIDW) = True Then
 
                                 lblProgressExport.Visible = True
-                                lblProgressExport.Text = "File: " & System.IO.Path.GetPathRoot(StrDwgName) & "....\" & System.IO.Path.GetFileName(StrDwgName)
+                                lblProgressExport.Text = "File: " & System.IO.Path.GetPathRoot(StrDocName) & "....\" & System.IO.Path.GetFileName(StrDocName)
                                 ' Refresh repaints the label at once. The export loop runs on the
                                 ' UI thread, so the label would otherwise not update until the
                                 ' loop ends.
@@ -75,17 +75,17 @@ Partial Public Class SheetMetal
                                 oDataMedium = InventorMatProp2.StandardAddInServer.IV.TransientObjects.CreateDataMedium
 
                                 ' Check whether the translator has 'SaveCopyAs' options.
-                                If oPDFOptions.HasSaveCopyAsOptions(oDrgDoc, oTransContext, oNameVlMap) = True Then
+                                If oPDFTranslator.HasSaveCopyAsOptions(oDrgDoc, oTransContext, oNameVlMap) = True Then
                                     ' Specify default value in NameValueMap.
                                     oNameVlMap.Value("All_Color_AS_Black") = 0
                                 End If
 
                                 ' Set the target file name.
-                                oDataMedium.FileName = FileName & System.IO.Path.GetFileNameWithoutExtension(StrDwgName) & ".pdf"
+                                oDataMedium.FileName = Folder & System.IO.Path.GetFileNameWithoutExtension(StrDocName) & ".pdf"
 
                                 ' Export data.
                                 Try
-                                    oPDFOptions.SaveCopyAs(oDrgDoc, oTransContext, oNameVlMap, oDataMedium)
+                                    oPDFTranslator.SaveCopyAs(oDrgDoc, oTransContext, oNameVlMap, oDataMedium)
                                 Finally
                                     ' True skips saving, so nothing changed in the drawing by
                                     ' opening or exporting it is written back. A failed export
@@ -97,7 +97,7 @@ Partial Public Class SheetMetal
                             ElseIf System.IO.File.Exists(sDWG) Then
 
                                 lblProgressExport.Visible = True
-                                lblProgressExport.Text = "File: " & System.IO.Path.GetPathRoot(StrDwgName) & "...\" & System.IO.Path.GetFileName(StrDwgName)
+                                lblProgressExport.Text = "File: " & System.IO.Path.GetPathRoot(StrDocName) & "...\" & System.IO.Path.GetFileName(StrDocName)
                                 lblProgressExport.Refresh()
 
                                 Dim oDrgDoc As DrawingDocument
@@ -113,17 +113,17 @@ Partial Public Class SheetMetal
                                 oDataMedium = InventorMatProp2.StandardAddInServer.IV.TransientObjects.CreateDataMedium
 
                                 ' Check whether the translator has 'SaveCopyAs' options.
-                                If oPDFOptions.HasSaveCopyAsOptions(oDrgDoc, oTransContext, oNameVlMap) = True Then
+                                If oPDFTranslator.HasSaveCopyAsOptions(oDrgDoc, oTransContext, oNameVlMap) = True Then
                                     ' Specify default value in NameValueMap.
                                     oNameVlMap.Value("All_Color_AS_Black") = 0
                                 End If
 
                                 ' Set the target file name.
-                                oDataMedium.FileName = FileName & System.IO.Path.GetFileNameWithoutExtension(StrDwgName) & ".pdf"
+                                oDataMedium.FileName = Folder & System.IO.Path.GetFileNameWithoutExtension(StrDocName) & ".pdf"
 
                                 ' Export data.
                                 Try
-                                    oPDFOptions.SaveCopyAs(oDrgDoc, oTransContext, oNameVlMap, oDataMedium)
+                                    oPDFTranslator.SaveCopyAs(oDrgDoc, oTransContext, oNameVlMap, oDataMedium)
                                 Finally
                                     oDrgDoc.Close(True)
                                 End Try
@@ -151,17 +151,17 @@ Partial Public Class SheetMetal
             Dim sIDW As String
             Dim sDWG As String
             Dim oDrgDoc As DrawingDocument
-            Dim StrDwgName As String
-            StrDwgName = oDoc.FullFileName
+            Dim StrDocName As String
+            StrDocName = oDoc.FullFileName
 
-            sIDW = System.IO.Path.GetDirectoryName(StrDwgName) & "\" & System.IO.Path.GetFileNameWithoutExtension(StrDwgName) & ".idw"
-            sDWG = System.IO.Path.GetDirectoryName(StrDwgName) & "\" & System.IO.Path.GetFileNameWithoutExtension(StrDwgName) & ".dwg"
+            sIDW = System.IO.Path.GetDirectoryName(StrDocName) & "\" & System.IO.Path.GetFileNameWithoutExtension(StrDocName) & ".idw"
+            sDWG = System.IO.Path.GetDirectoryName(StrDocName) & "\" & System.IO.Path.GetFileNameWithoutExtension(StrDocName) & ".dwg"
 
 
             If System.IO.File.Exists(sIDW) = True Then
 
                 lblProgressExport.Visible = True
-                lblProgressExport.Text = "File: " & System.IO.Path.GetPathRoot(StrDwgName) & "...\" & System.IO.Path.GetFileName(StrDwgName)
+                lblProgressExport.Text = "File: " & System.IO.Path.GetPathRoot(StrDocName) & "...\" & System.IO.Path.GetFileName(StrDocName)
                 lblProgressExport.Refresh()
 
                 oDrgDoc = InventorMatProp2.StandardAddInServer.IV.Documents.Open(sIDW, True)
@@ -176,17 +176,17 @@ Partial Public Class SheetMetal
                 oDataMedium = InventorMatProp2.StandardAddInServer.IV.TransientObjects.CreateDataMedium
 
                 ' Check whether the translator has 'SaveCopyAs' options.
-                If oPDFOptions.HasSaveCopyAsOptions(oDrgDoc, oTransContext, oNameVlMap) = True Then
+                If oPDFTranslator.HasSaveCopyAsOptions(oDrgDoc, oTransContext, oNameVlMap) = True Then
                     ' Specify default value in NameValueMap.
                     oNameVlMap.Value("All_Color_AS_Black") = 0
                 End If
 
                 ' Set the target file name.
-                oDataMedium.FileName = FileName & System.IO.Path.GetFileNameWithoutExtension(StrDwgName) & ".pdf"
+                oDataMedium.FileName = Folder & System.IO.Path.GetFileNameWithoutExtension(StrDocName) & ".pdf"
 
                 ' Export data.
                 Try
-                    oPDFOptions.SaveCopyAs(oDrgDoc, oTransContext, oNameVlMap, oDataMedium)
+                    oPDFTranslator.SaveCopyAs(oDrgDoc, oTransContext, oNameVlMap, oDataMedium)
                 Finally
                     oDrgDoc.Close(True)
                 End Try
@@ -194,7 +194,7 @@ Partial Public Class SheetMetal
             ElseIf System.IO.File.Exists(sDWG) Then
 
                 lblProgressExport.Visible = True
-                lblProgressExport.Text = "File: " & System.IO.Path.GetPathRoot(StrDwgName) & "....\" & System.IO.Path.GetFileName(StrDwgName)
+                lblProgressExport.Text = "File: " & System.IO.Path.GetPathRoot(StrDocName) & "....\" & System.IO.Path.GetFileName(StrDocName)
                 lblProgressExport.Refresh()
 
                 oDrgDoc = InventorMatProp2.StandardAddInServer.IV.Documents.Open(sDWG, True)
@@ -209,17 +209,17 @@ Partial Public Class SheetMetal
                 oDataMedium = InventorMatProp2.StandardAddInServer.IV.TransientObjects.CreateDataMedium
 
                 ' Check whether the translator has 'SaveCopyAs' options.
-                If oPDFOptions.HasSaveCopyAsOptions(oDrgDoc, oTransContext, oNameVlMap) = True Then
+                If oPDFTranslator.HasSaveCopyAsOptions(oDrgDoc, oTransContext, oNameVlMap) = True Then
                     ' Specify default value in NameValueMap.
                     oNameVlMap.Value("All_Color_AS_Black") = 0
                 End If
 
                 ' Set the target file name.
-                oDataMedium.FileName = FileName & System.IO.Path.GetFileNameWithoutExtension(StrDwgName) & ".pdf"
+                oDataMedium.FileName = Folder & System.IO.Path.GetFileNameWithoutExtension(StrDocName) & ".pdf"
 
                 ' Export data.
                 Try
-                    oPDFOptions.SaveCopyAs(oDrgDoc, oTransContext, oNameVlMap, oDataMedium)
+                    oPDFTranslator.SaveCopyAs(oDrgDoc, oTransContext, oNameVlMap, oDataMedium)
                 Finally
                     oDrgDoc.Close(True)
                 End Try
@@ -237,7 +237,7 @@ Partial Public Class SheetMetal
     ''' Builds an export name from up to seven enabled slots in settings. Each slot names a field by
     ''' one of the labels tested below.
     ''' </summary>
-    Function FileName2(ByVal PartName As String, ByVal PartNumber As String, ByVal Revision As String, ByVal Material As String, ByVal Thickness As String, ByVal Qty As String, ByVal Dimensions As String) As String
+    Function ExtendedFileName(ByVal PartName As String, ByVal PartNumber As String, ByVal Revision As String, ByVal Material As String, ByVal Thickness As String, ByVal Qty As String, ByVal Dimensions As String) As String
 
         Dim Filename As String = ""
 
@@ -416,7 +416,6 @@ Partial Public Class SheetMetal
     ''' Makes every row's checkbox cell follow the select-all box.
     ''' </summary>
     Private Sub chkSelectAll_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkSelectAll.CheckedChanged
-        Dim CheckBoxFalse As Integer = 0
 
 
         For RowViewASM As Integer = 0 To DataGridView1.RowCount - 1
@@ -452,9 +451,9 @@ Partial Public Class SheetMetal
         oRefDocs = oAsmDoc.AllReferencedDocuments
 
         For Each oRefDoc In oRefDocs
-            Dim StrDwgName As String = oRefDoc.FullFileName
+            Dim StrDocName As String = oRefDoc.FullFileName
 
-            If DataGridView1.Item(0, DataGridView1.CurrentCell.RowIndex).Value = System.IO.Path.GetFileNameWithoutExtension(StrDwgName) Then
+            If DataGridView1.Item(0, DataGridView1.CurrentCell.RowIndex).Value = System.IO.Path.GetFileNameWithoutExtension(StrDocName) Then
 
 
                 Dim oPartDoc As PartDocument
@@ -482,12 +481,12 @@ Partial Public Class SheetMetal
 
         For Each oRefDoc In oRefDocs
 
-            Dim StrDwgName As String = oRefDoc.FullFileName
+            Dim StrDocName As String = oRefDoc.FullFileName
 
-            Dim sIDW As String = System.IO.Path.GetDirectoryName(StrDwgName) & "\" & System.IO.Path.GetFileNameWithoutExtension(StrDwgName) & ".idw"
-            Dim sDWG As String = System.IO.Path.GetDirectoryName(StrDwgName) & "\" & System.IO.Path.GetFileNameWithoutExtension(StrDwgName) & ".dwg"
+            Dim sIDW As String = System.IO.Path.GetDirectoryName(StrDocName) & "\" & System.IO.Path.GetFileNameWithoutExtension(StrDocName) & ".idw"
+            Dim sDWG As String = System.IO.Path.GetDirectoryName(StrDocName) & "\" & System.IO.Path.GetFileNameWithoutExtension(StrDocName) & ".dwg"
 
-            If DataGridView1.Item(0, DataGridView1.CurrentCell.RowIndex).Value = System.IO.Path.GetFileNameWithoutExtension(StrDwgName) Then
+            If DataGridView1.Item(0, DataGridView1.CurrentCell.RowIndex).Value = System.IO.Path.GetFileNameWithoutExtension(StrDocName) Then
 
                 If System.IO.File.Exists(sIDW) Then
 
@@ -567,8 +566,8 @@ Partial Public Class SheetMetal
         Dim oPane As BrowserPane = oasmDoc.BrowserPanes.ActivePane
 
 
-        Dim BowserFolders As ObjectCollection
-        BowserFolders = InventorMatProp2.StandardAddInServer.IV.TransientObjects.CreateObjectCollection
+        Dim BrowserFolders As ObjectCollection
+        BrowserFolders = InventorMatProp2.StandardAddInServer.IV.TransientObjects.CreateObjectCollection
 
 
         Dim oRootNode As BrowserNode
@@ -592,8 +591,8 @@ Partial Public Class SheetMetal
         Next
 
         If m = True Then
-            ' BowserFolders is empty, so the new folder starts with no contents.
-            oBrowserFolder2 = oPane.AddBrowserFolder("Fasteners", BowserFolders)
+            ' BrowserFolders is empty, so the new folder starts with no contents.
+            oBrowserFolder2 = oPane.AddBrowserFolder("Fasteners", BrowserFolders)
 
         End If
 
