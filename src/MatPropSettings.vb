@@ -238,14 +238,14 @@ Public Class MatPropSettings
     ''' Wired to CheckedChanged, so it also runs when Load sets the box from settings, enabling OK
     ''' and Apply whenever the saved value is True.
     ''' </summary>
-    Private Sub chkSetPolyline_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkSetPolyline.CheckedChanged
+    Private Sub chkSetPolyline_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkSetPolyline.CheckedChanged
 
         btnOkSettings.Enabled = True
         btnApplySettings.Enabled = True
 
     End Sub
 
-    Private Sub txtLayerNameContour_KeyPress(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtLayerNameContour.TextChanged
+    Private Sub txtLayerNameContour_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtLayerNameContour.TextChanged
         ' TextChanged fires after the key changes the text, so this compares the text with this
         ' keystroke in it.
         If txtLayerNameContour.Text = My.Settings.ContourLayerName Then
@@ -256,7 +256,7 @@ Public Class MatPropSettings
         End If
     End Sub
 
-    Private Sub txtLayerNameBend_KeyPress(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtLayerNameBend.TextChanged
+    Private Sub txtLayerNameBend_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtLayerNameBend.TextChanged
         If txtLayerNameBend.Text = My.Settings.BendLayerName Then
             Exit Sub
         Else
@@ -299,7 +299,7 @@ Public Class MatPropSettings
 
     End Sub
 
-    Private Sub txtDOSname_KeyPress(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtDOSname.TextChanged
+    Private Sub txtDOSname_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtDOSname.TextChanged
         If txtDOSname.Text = My.Settings.DOSname Then
             Exit Sub
         Else
@@ -310,38 +310,38 @@ Public Class MatPropSettings
 
     Private Sub btnMoveUp2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMoveUp2.Click
         'check file name tekenblad: move up
-        MoveItem2(chkSheetMetalFileName, -1)
+        MoveItem(chkSheetMetalFileName, -1)
         btnApplySettings.Enabled = True
         btnOkSettings.Enabled = True
     End Sub
 
     Private Sub btnMoveDown2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMoveDown2.Click
         'check file name tekenblad: move down
-        MoveItem2(chkSheetMetalFileName, 1)
+        MoveItem(chkSheetMetalFileName, 1)
         btnApplySettings.Enabled = True
         btnOkSettings.Enabled = True
 
     End Sub
 
-    Public Sub MoveItem2(ByVal list As CheckedListBox, ByVal direction As Integer)
+    Public Sub MoveItem(ByVal list As CheckedListBox, ByVal direction As Integer)
 
         ' SelectedIndex is -1 when nothing is selected, which fails both tests. Up needs an item
         ' below the top, down one above the bottom.
         If ((direction = -1 And list.SelectedIndex > 0) Or (direction = 1 And list.SelectedIndex >= 0 And list.SelectedIndex < list.Items.Count - 1)) Then
             Dim index As Integer = list.SelectedIndex
             Dim item As String = list.Items(index)
-            Dim lBool As Boolean
+            Dim isChecked As Boolean
             ' Read the check state before removal; the reinserted item comes back unchecked.
             If list.GetItemCheckState(list.SelectedIndex) = CheckState.Checked Then
-                lBool = True
+                isChecked = True
             Else
-                lBool = False
+                isChecked = False
             End If
 
             list.Items.RemoveAt(index)
             ' Example: the item at index 2 moving up is reinserted at index 1.
             list.Items.Insert(index + direction, item)
-            chkSheetMetalFileName.SetItemChecked(index + direction, lBool)
+            chkSheetMetalFileName.SetItemChecked(index + direction, isChecked)
             ' Keep the moved item selected so repeated clicks keep moving it.
             chkSheetMetalFileName.SelectedIndex = index + direction
         End If
@@ -349,10 +349,9 @@ Public Class MatPropSettings
     End Sub
 
     ''' <summary>
-    ''' Handles Click, not DoubleClick, so any click on the list marks the settings as changed, even
-    ''' one that only selects an item.
+    ''' Any click on the list marks the settings as changed, even one that only selects an item.
     ''' </summary>
-    Private Sub chkSheetMetalFileName_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkSheetMetalFileName.Click
+    Private Sub chkSheetMetalFileName_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkSheetMetalFileName.Click
         btnApplySettings.Enabled = True
         btnOkSettings.Enabled = True
     End Sub
