@@ -120,8 +120,8 @@ Public Class StandardAddInServer
         Dim asmRibbon As Ribbon
         asmRibbon = IV.UserInterfaceManager.Ribbons.Item("Assembly")
 
-        Dim flatpatternPanel1 As RibbonPanel
-        Dim partFlatPatternTabID, partModelTab As RibbonTab
+        Dim flatPatternPanel As RibbonPanel
+        Dim partFlatPatternTab, partModelTab As RibbonTab
         Dim prtMiscPanel As RibbonPanel
 
         'Get the Part Ribbon and Tabs 
@@ -130,7 +130,7 @@ Public Class StandardAddInServer
 
         assemblyTab = asmRibbon.RibbonTabs.Item("id_TabAssemble")
 
-        Dim shtmtlMiscPanel1 As RibbonPanel
+        Dim sheetMetalPanel As RibbonPanel
         Dim partSheetMetalTab As RibbonTab
         Dim weldPanel As RibbonPanel
 
@@ -139,22 +139,22 @@ Public Class StandardAddInServer
 
         partModelTab = partRibbon.RibbonTabs.Item("id_TabModel")
         partSheetMetalTab = partRibbon.RibbonTabs.Item("id_TabSheetMetal")
-        partFlatPatternTabID = partRibbon.RibbonTabs.Item("id_TabFlatPattern")  'Sheet Metal Flat pattern mode 
+        partFlatPatternTab = partRibbon.RibbonTabs.Item("id_TabFlatPattern")  'Sheet Metal Flat pattern mode 
 
         'Add panels to the ribbons to sit our buttons in
         asmMiscPanel = assemblyTab.RibbonPanels.Add("MatProp", "RibbonUIMatPropPanel", m_ClientID, "", False)
         weldPanel = weldTab.RibbonPanels.Add("MatProp", "RibbonUIMatPropPanel", m_ClientID, "", False)
         prtMiscPanel = partModelTab.RibbonPanels.Add("MatProp", "RibbonUIMatPropPanel", m_ClientID, "", False)
-        shtmtlMiscPanel1 = partSheetMetalTab.RibbonPanels.Add("MatProp", "RibbonUIMatPropPanel", m_ClientID, "", False)
-        flatpatternPanel1 = partFlatPatternTabID.RibbonPanels.Add("MatProp", "RibbonUIMatPropPanel", m_ClientID, "", False)
+        sheetMetalPanel = partSheetMetalTab.RibbonPanels.Add("MatProp", "RibbonUIMatPropPanel", m_ClientID, "", False)
+        flatPatternPanel = partFlatPatternTab.RibbonPanels.Add("MatProp", "RibbonUIMatPropPanel", m_ClientID, "", False)
 
         ' The same button definition sits on several panels, so every copy runs the same click
         ' handler. True, True asks for the large icon with its text shown.
         asmMiscPanel.CommandControls.AddButton(m_MatPropSheetMetalButtonDef, True, True, "", False)
         weldPanel.CommandControls.AddButton(m_MatPropSheetMetalButtonDef, True, True, "", False)
         prtMiscPanel.CommandControls.AddButton(m_MatPropSheetMetalButtonDef, True, True, "", False)
-        shtmtlMiscPanel1.CommandControls.AddButton(m_MatPropSheetMetalButtonDef, True, True, "", False)
-        flatpatternPanel1.CommandControls.AddButton(m_MatPropSheetMetalButtonDef, True, True, "", False)
+        sheetMetalPanel.CommandControls.AddButton(m_MatPropSheetMetalButtonDef, True, True, "", False)
+        flatPatternPanel.CommandControls.AddButton(m_MatPropSheetMetalButtonDef, True, True, "", False)
 
     End Sub
 
@@ -384,7 +384,7 @@ Public Class StandardAddInServer
         For Each commandbar In CommandBars
             'Add button to command bar
             If commandbar Is DirectCast(asmEnv.PanelBar, PanelBarObject).DefaultCommandBar Then
-                commandbar.Controls.AddButton((Me.m_MatPropSheetMetalButtonDef), 0)
+                commandbar.Controls.AddButton(m_MatPropSheetMetalButtonDef, 0)
             End If
         Next
     End Sub
