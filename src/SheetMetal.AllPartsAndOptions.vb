@@ -56,10 +56,10 @@ Partial Public Class SheetMetal
                     partfilename = Document.FullFileName
                     ' Read property values from the property sets.
                     opropset_summary = Document.PropertySets.Item("{F29F85E0-4FF9-1068-AB91-08002B27B3D9}")
-                    opropset_project1 = Document.PropertySets.Item("{32853F0F-3444-11D1-9E93-0060B03C1CA6}")
+                    opropset_design = Document.PropertySets.Item("{32853F0F-3444-11D1-9E93-0060B03C1CA6}")
 
-                    Description = opropset_project1.Item("Description").Value
-                    Material = opropset_project1.Item("Material").Value
+                    Description = opropset_design.Item("Description").Value
+                    Material = opropset_design.Item("Material").Value
                     Revision = opropset_summary.Item("Revision Number").Value
 
                     ' Use AllReferencedOccurrences method to get a list of occurrences of

@@ -79,13 +79,13 @@ Partial Public Class SheetMetal
                     Dim strUnfoldDirectory As String
 
                     ' This set supplies the "Part Number" value used in file names.
-                    opropset_project1 = oPartDoc.PropertySets.Item("{32853F0F-3444-11D1-9E93-0060B03C1CA6}")
+                    opropset_design = oPartDoc.PropertySets.Item("{32853F0F-3444-11D1-9E93-0060B03C1CA6}")
 
                     ' The custom property set is read here so the SetFileName = 2 naming can look
                     ' up the property named in DOSname.
                     invCustomPropertySet = oPartDoc.PropertySets.Item("{D5CDD505-2E9C-101B-9397-08002B2CF9AE}")
 
-                    PartNr = opropset_project1.Item("Part Number").Value
+                    PartNr = opropset_design.Item("Part Number").Value
                     ActPartFullFileName = oPartDoc.FullFileName
                     oSMDefinition = CType(oPartDoc, PartDocument).ComponentDefinition
 
@@ -407,9 +407,9 @@ Partial Public Class SheetMetal
                 Dim PartNr As String
                 Dim ActPartFullFileName As String
 
-                opropset_project1 = oDoc.PropertySets.Item("{32853F0F-3444-11D1-9E93-0060B03C1CA6}")
+                opropset_design = oDoc.PropertySets.Item("{32853F0F-3444-11D1-9E93-0060B03C1CA6}")
 
-                PartNr = opropset_project1.Item("Part Number").Value
+                PartNr = opropset_design.Item("Part Number").Value
                 ActPartFullFileName = oDoc.FullFileName
                 oSMDefinition = CType(oDoc, PartDocument).ComponentDefinition
 

@@ -37,7 +37,7 @@ Partial Public Class SheetMetal
     Private oDoc As Inventor.Document = Global.InventorMatProp2.InventorMatProp2.StandardAddInServer.IV.ActiveEditDocument
 
     Dim opropset_summary As Inventor.PropertySet 'Define property set required to be changed
-    Dim opropset_project1 As Inventor.PropertySet 'Define property set required to be changed
+    Dim opropset_design As Inventor.PropertySet 'Define property set required to be changed
     Dim invCustomPropertySet As Inventor.PropertySet ' Inventor property set PropertySet object added by the developer
     Dim invProperty As Inventor.Property
 
